@@ -15,7 +15,7 @@ Module M_変数一覧
     ''' PosS(1) holds two elements, at indexes 0 and 1.
     ''' </summary>
     Public PosS(1) As Double, PosX, PosY, StrLen, PosY2 As Double     '数字
-    Public H, I, J, K, L As Long, Row, Column, BefRow As Integer      '数字（整数型）
+    Public H, I, J, K, L As Integer, Row, Column, BefRow As Integer      '数字（整数型）
     Public InsertIndex As Integer,KaisiNo As Integer, IntBox() As Integer, RndInt() As Integer '数字（整数型）
     Public Str1, Str2, Str3 As String               '文字
     ''' <summary>

@@ -1,0 +1,102 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs a test on a UI thread of its own, on a fresh data folder, and answers the dialogs that
+''' the program opens meanwhile.
+''' </summary>
+Friend Module Ui
+
+    ''' <summary>
+    ''' Gives M_変数一覧.DataPath a new empty folder, runs body on a new STA thread (which gets its
+    ''' own My.Forms instances) and rethrows what it threw.
+    ''' </summary>
+    Friend Function RunOnFolder(body As Action(Of String), Optional prepare As Action(Of String) = Nothing) As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "evvira-" & Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(folder)
+        If prepare IsNot Nothing Then prepare(folder)
+        Dim failure As Exception = Nothing
+        Dim t As New Thread(Sub()
+                                Try
+                                    ResetSharedVariables()
+                                    DataPath = folder
+                                    body(folder)
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                        f.Dispose()
+                                    Next
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        t.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+        Return folder
+    End Function
+
+    ''' <summary>Puts the shared variables of M_変数一覧 back as a new start of the program has them.</summary>
+    Private Sub ResetSharedVariables()
+        For Each field In GetType(F_メイン).Assembly.GetType("Evvira.M_変数一覧").GetFields()
+            If field.Name <> "DefoPath" AndAlso field.Name <> "Rand" Then
+                field.SetValue(Nothing, If(field.FieldType.IsValueType, Activator.CreateInstance(field.FieldType), Nothing))
+            End If
+        Next
+        ReDim PosS(1)
+        OpenFD = New OpenFileDialog
+    End Sub
+
+    ''' <summary>The main form as the program starts it.</summary>
+    Friend Function StartMain() As F_メイン
+        Dim main = My.MyProject.Forms.F_メイン
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' Runs action while a timer hands each form that opens meanwhile (a dialog, a MsgBox or a
+    ''' modeless form) to the next of answers, in order; returns the texts of the MsgBoxes seen.
+    ''' </summary>
+    Friend Function Answering(action As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim queue As New Queue(Of Action(Of Form))(answers)
+        Dim messages As New List(Of String)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                       If seen.Contains(f) OrElse Not f.Visible Then Continue For
+                                       seen.Add(f)
+                                       Dim text = MessageText(f)
+                                       If text IsNot Nothing Then messages.Add(text)
+                                       If queue.Count = 0 Then
+                                           Throw New InvalidOperationException("unanswered window: " & f.Text & " " & text)
+                                       End If
+                                       queue.Dequeue()(f)
+                                   Next
+                               End Sub
+        timer.Start()
+        Try
+            action()
+            Application.DoEvents()
+        Finally
+            timer.Stop()
+            timer.Dispose()
+        End Try
+        If queue.Count > 0 Then Throw New InvalidOperationException(queue.Count & " answers left unused; messages: " & String.Join(" / ", messages))
+        Return messages
+    End Function
+
+    ''' <summary>The text of Mono's MsgBox window, or Nothing for another form.</summary>
+    Friend Function MessageText(f As Form) As String
+        Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If field Is Nothing Then Return Nothing
+        Return CStr(field.GetValue(f))
+    End Function
+
+    ''' <summary>An answer that closes a MsgBox or a dialog with the given result.</summary>
+    Friend Function Reply(result As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = result
+    End Function
+
+End Module
