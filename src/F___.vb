@@ -108,14 +108,18 @@ Public Class F_履歴
         List_個別.Items.Clear()
 
         TempBox = Split(TempBox3(I), ";", , vbBinaryCompare)     '選択対象が;を区切りで複数項目存在
-        ReDim AtaiBox(UBound(TempBox))
+        If BtValuse = "展開" Then
+            ReDim AtaiBox(UBound(TempBox))
+        End If
 
         If KouHai <> "Haibun" Then
             Text_保存名.Text = TempBox(0)
         End If
 
         If KouHai = "Haibun" Then
-            AtaiBox(0) = TempBox(0)     'コンボの選択状態と名前分割　前処理
+            If BtValuse = "展開" Then
+                AtaiBox(0) = TempBox(0)     'コンボの選択状態と名前分割　前処理
+            End If
 
             TempBox2 = Split(TempBox(0), "<@>", , vbBinaryCompare)  'コンボの選択状態と名前を分割
             Text_保存名.Text = TempBox2(0)
@@ -134,9 +138,10 @@ Public Class F_履歴
                 End If
             End If
         Next
-        ' In normal mode the loop fills only slots 0 to UBound-1, so the empty last slot is
+        ' In normal expand mode the loop fills only slots 0 to UBound-1, so the empty last slot is
         ' dropped. Example: "A;1;2" gives AtaiBox(0..2) holding 1 and 2, trimmed to AtaiBox(0..1).
-        If AtaiBox(UBound(AtaiBox)) Is Nothing Then
+        ' In save mode AtaiBox keeps the caller's current rows.
+        If BtValuse = "展開" AndAlso AtaiBox(UBound(AtaiBox)) Is Nothing Then
             ReDim Preserve AtaiBox(UBound(AtaiBox) - 1)
         End If
     End Sub

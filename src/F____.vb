@@ -386,7 +386,8 @@ Public Class F_メイン
             BtValuse = "展開"
         End If
 
-        '   保存・展開履歴Form呼出
+        '   保存・展開履歴Form呼出（項目の履歴を対象にする）
+        KouHai = ""
         F_履歴.ShowDialog()
 
         '   応答が帰ってこなければ終わり
@@ -1176,6 +1177,8 @@ Public Class F_メイン
     '   枠内一覧文字列表示（名前、作品名 等を表示）
     '***************************************************************************************
     Private Sub List_対象人物一覧_DrawItem(sender As Object, e As DrawItemEventArgs) Handles List_対象人物一覧.DrawItem
+
+        Dim Str1 As String
 
         '   項目番号が０未満なら描画せず終了
         If e.Index = -1 Then

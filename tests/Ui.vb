@@ -8,7 +8,7 @@ Friend Module Ui
 
     ''' <summary>
     ''' Gives M_変数一覧.DataPath a new empty folder, runs body on a new STA thread (which gets its
-    ''' own My.Forms instances) and rethrows what it threw.
+    ''' own My.Forms instances) and rethrows what it threw. Returns the folder.
     ''' </summary>
     Friend Function RunOnFolder(body As Action(Of String), Optional prepare As Action(Of String) = Nothing) As String
         Dim folder = Path.Combine(Path.GetTempPath(), "evvira-" & Guid.NewGuid().ToString("N")) & "/"
@@ -54,27 +54,63 @@ Friend Module Ui
         Return main
     End Function
 
+    ''' <summary>What the program threw inside a message loop (a modal dialog), if anything.</summary>
+    Private thrown As Exception
+
+    Private Sub Record(sender As Object, e As ThreadExceptionEventArgs)
+        If thrown Is Nothing Then thrown = e.Exception
+    End Sub
+
     ''' <summary>
     ''' Runs action while a timer hands each form that opens meanwhile (a dialog, a MsgBox or a
     ''' modeless form) to the next of answers, in order; returns the texts of the MsgBoxes seen.
+    ''' A window left over, an exception or 20 seconds close every new window and fail the test.
     ''' </summary>
     Friend Function Answering(action As Action, ParamArray answers As Action(Of Form)()) As List(Of String)
-        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim seen As New HashSet(Of Form)(before)
         Dim queue As New Queue(Of Action(Of Form))(answers)
         Dim messages As New List(Of String)
+        Dim problem As Exception = Nothing
+        Dim deadline = DateTime.Now.AddSeconds(20)
+        Dim closeNew = Sub()
+                           For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) Not before.Contains(x)).ToList()
+                               f.DialogResult = DialogResult.Cancel
+                               If Not f.Modal Then f.Hide()
+                           Next
+                       End Sub
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                       If seen.Contains(f) OrElse Not f.Visible Then Continue For
-                                       seen.Add(f)
-                                       Dim text = MessageText(f)
-                                       If text IsNot Nothing Then messages.Add(text)
-                                       If queue.Count = 0 Then
-                                           Throw New InvalidOperationException("unanswered window: " & f.Text & " " & text)
-                                       End If
-                                       queue.Dequeue()(f)
-                                   Next
+                                   If thrown IsNot Nothing AndAlso problem Is Nothing Then problem = thrown
+                                   If problem Is Nothing AndAlso DateTime.Now > deadline Then problem = New TimeoutException("a window stayed open")
+                                   If problem IsNot Nothing Then
+                                       closeNew()
+                                       Return
+                                   End If
+                                   Try
+                                       For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                           If seen.Contains(f) OrElse Not f.Visible Then Continue For
+                                           seen.Add(f)
+                                           Dim text = MessageText(f)
+                                           If text IsNot Nothing Then messages.Add(text)
+                                           If queue.Count = 0 Then Throw New InvalidOperationException("unanswered window: " & f.Text & " " & text)
+                                           ' Posted, so that a dialog the answer opens gets its own ticks.
+                                           Dim answer = queue.Dequeue()
+                                           f.BeginInvoke(Sub()
+                                                             Try
+                                                                 answer(f)
+                                                             Catch ex As Exception
+                                                                 If problem Is Nothing Then problem = ex
+                                                             End Try
+                                                         End Sub)
+                                       Next
+                                   Catch ex As Exception
+                                       If problem Is Nothing Then problem = ex
+                                       closeNew()
+                                   End Try
                                End Sub
+        thrown = Nothing
+        AddHandler Application.ThreadException, AddressOf Record
         timer.Start()
         Try
             action()
@@ -82,7 +118,10 @@ Friend Module Ui
         Finally
             timer.Stop()
             timer.Dispose()
+            RemoveHandler Application.ThreadException, AddressOf Record
         End Try
+        If problem Is Nothing Then problem = thrown
+        If problem IsNot Nothing Then Throw New Exception(problem.Message & " (messages: " & String.Join(" / ", messages) & ")", problem)
         If queue.Count > 0 Then Throw New InvalidOperationException(queue.Count & " answers left unused; messages: " & String.Join(" / ", messages))
         Return messages
     End Function
