@@ -505,6 +505,7 @@ Public Class F_メイン
         Dim J2 As Integer
         Dim J3 As Integer
         Dim K2 As Long
+        Dim HanniBox() As String
 
         '   登録人物対象数が０なら条件は選択できない
         If FileData(0) = "" Then
@@ -833,18 +834,18 @@ Public Class F_メイン
                             Str1 = TempBox2(J3)
                             Str2 = "="
                             '   区切り分割
-                            TempBox2 = Split(Str1, "-")
+                            HanniBox = Split(Str1, "-")
                             '   分割が出来ていれば処理を続行
-                            If TempBox2.Length = 2 Then
+                            If HanniBox.Length = 2 Then
                                 '   数値ならば数値で計算される
                                 If IsNumeric(TempBox3(1)) Then
-                                    If CDbl(TempBox3(1)) <= CDbl(TempBox2(1)) And CDbl(TempBox3(1)) >= CDbl(TempBox2(0)) Then
+                                    If CDbl(TempBox3(1)) <= CDbl(HanniBox(1)) And CDbl(TempBox3(1)) >= CDbl(HanniBox(0)) Then
                                         FlgBox(I3) = True
                                         Exit For
                                     End If
                                 Else
                                     '   テキストの場合は文字数で換算
-                                    If Len(TempBox3(1)) <= TempBox2(1) And Len(TempBox3(1)) >= TempBox2(0) Then
+                                    If Len(TempBox3(1)) <= HanniBox(1) And Len(TempBox3(1)) >= HanniBox(0) Then
                                         FlgBox(I3) = True
                                         Exit For
                                     End If
@@ -858,18 +859,18 @@ Public Class F_メイン
                             Str1 = TempBox2(J3)
                             Str2 = "="
                             '   区切り分割
-                            TempBox2 = Split(Str1, "-")
+                            HanniBox = Split(Str1, "-")
                             '   分割が出来ていれば処理を続行
-                            If TempBox2.Length = 2 Then
+                            If HanniBox.Length = 2 Then
                                 '   数値ならば数値で計算される
                                 If IsNumeric(TempBox3(1)) Then
-                                    If CDbl(TempBox3(1)) > CDbl(TempBox2(1)) Or CDbl(TempBox3(1)) < CDbl(TempBox2(0)) Then
+                                    If CDbl(TempBox3(1)) > CDbl(HanniBox(1)) Or CDbl(TempBox3(1)) < CDbl(HanniBox(0)) Then
                                         FlgBox(I3) = True
                                         Exit For
                                     End If
                                 Else
                                     '   テキストの場合は文字数で換算
-                                    If Len(TempBox3(1)) > TempBox2(1) Or Len(TempBox3(1)) < TempBox2(0) Then
+                                    If Len(TempBox3(1)) > HanniBox(1) Or Len(TempBox3(1)) < HanniBox(0) Then
                                         FlgBox(I3) = True
                                         Exit For
                                     End If

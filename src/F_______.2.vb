@@ -20,7 +20,7 @@ Public Class F_抜き出し条件
         ReDim M_変数一覧.ReadBox(0)                     ' --- 一時保存用の配列の初期化
         M_変数一覧.I = 0                                ' --- 加算変数
 
-        For i = 1 To UBound(M_変数一覧.ItemData)                                    ' --- 項目一覧から以下を取り出す
+        For i As Integer = 1 To UBound(M_変数一覧.ItemData)                                    ' --- 項目一覧から以下を取り出す
             M_変数一覧.TempBox = Split(M_変数一覧.ItemData(i), ";")                 ' --- 一覧に追加（項目名;項目タイプ;初期値;IMEモード;データの形;以降の文字数）
             ' Only Text and Combo items can be used as conditions.
             If M_変数一覧.TempBox(1) = "Text" Or M_変数一覧.TempBox(1) = "Combo" Then
@@ -38,7 +38,7 @@ Public Class F_抜き出し条件
             Dim L As Long                               ' --- 加算有効桁数
             L = UBound(M_変数一覧.TempBox2)
 
-            For j = 0 To UBound(M_変数一覧.Jouken)                              ' --- 条件を取得
+            For j As Integer = 0 To UBound(M_変数一覧.Jouken)                              ' --- 条件を取得
                 M_変数一覧.TempBox2(j) = M_変数一覧.Jouken(j)
                 M_変数一覧.TempBox = Split(M_変数一覧.Jouken(j), "[@]")
                 M_変数一覧.TempBox = Split(M_変数一覧.TempBox(0), ";")
@@ -291,7 +291,7 @@ Public Class F_抜き出し条件
         If M_変数一覧.J < 0 Then M_変数一覧.J = 0
         ReDim M_変数一覧.TempBox3(M_変数一覧.J)
 
-        For i = 0 To UBound(M_変数一覧.TempBox2)                                    ' --- 空ではない要素を前から後ろに向けて順に新しい変数に移動させる
+        For i As Integer = 0 To UBound(M_変数一覧.TempBox2)                                    ' --- 空ではない要素を前から後ろに向けて順に新しい変数に移動させる
             If M_変数一覧.TempBox2(i) <> "" Then
                 M_変数一覧.TempBox3(M_変数一覧.I) = M_変数一覧.TempBox2(i)
                 M_変数一覧.I = M_変数一覧.I + 1
@@ -433,7 +433,7 @@ Public Class F_抜き出し条件
             If Me.Combo_条件範囲.SelectedIndex = 14 Or Me.Combo_条件範囲.SelectedIndex = 15 Then    ' --- 条件範囲が「以内」か「以外」であれば
                 M_変数一覧.Str1 = Me.Text_条件.Text                                                 ' --- 正常なものに戻す
                 Me.Text_条件.Text = ""
-                For i = 0 To UBound(M_変数一覧.TempBox3)                                            ' --- ;で区切って順にチェックする
+                For i As Integer = 0 To UBound(M_変数一覧.TempBox3)                                            ' --- ;で区切って順にチェックする
                     M_変数一覧.FLG = False
                     ' Each ";" segment must have a hyphen with text on both sides. On the first
                     ' failure the typed text is restored and nothing is saved.
@@ -450,7 +450,7 @@ Public Class F_抜き出し条件
 
                         M_変数一覧.AtaiBox = Split(M_変数一覧.TempBox3(i), "-")
                         ' Puts the smaller bound first, e.g. "50-10" is saved as "10-50".
-                        If M_変数一覧.AtaiBox(0) > M_変数一覧.AtaiBox(1) Then
+                        If Val(M_変数一覧.AtaiBox(0)) > Val(M_変数一覧.AtaiBox(1)) Then
                             M_変数一覧.Str1 = M_変数一覧.AtaiBox(0)
                             M_変数一覧.AtaiBox(0) = M_変数一覧.AtaiBox(1)
                             M_変数一覧.AtaiBox(1) = M_変数一覧.Str1
@@ -466,7 +466,7 @@ Public Class F_抜き出し条件
             ' --- 配列に入れる
 
             M_変数一覧.J = 2
-            For i = 0 To UBound(M_変数一覧.TempBox3)                        ' --- 複数条件の場合改行
+            For i As Integer = 0 To UBound(M_変数一覧.TempBox3)                        ' --- 複数条件の場合改行
                 ' TempBox was cut to three fields, so it grows one slot per extra condition. An
                 ' empty box still writes "" into field 2.
                 If UBound(M_変数一覧.TempBox) < (M_変数一覧.J + i) Then     ' --- 初期設定なら
@@ -481,7 +481,7 @@ Public Class F_抜き出し条件
             ' then ends with only item data and range, which Bt_決定 rejects.
             ReDim M_変数一覧.TempBox3(Me.CList_条件.CheckedItems.Count - 1) ' --- 行にデータ作成
 
-            For i = 0 To UBound(M_変数一覧.TempBox3)                        ' --- 文字列として取り出す
+            For i As Integer = 0 To UBound(M_変数一覧.TempBox3)                        ' --- 文字列として取り出す
                 M_変数一覧.K = Me.CList_条件.CheckedIndices(i)
                 M_変数一覧.TempBox(M_変数一覧.J) = CStr(Me.CList_条件.Items(M_変数一覧.K))
                 M_変数一覧.J = M_変数一覧.J + 1
@@ -494,7 +494,7 @@ Public Class F_抜き出し条件
         ' index 2 on. The list and the stored entries share one index, so the entry goes back to
         ' slot I.
         M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.TempBox(0) & "[@]" & M_変数一覧.TempBox(1) & "[@]"
-        For j = 2 To UBound(M_変数一覧.TempBox)
+        For j As Integer = 2 To UBound(M_変数一覧.TempBox)
             M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.TempBox2(M_変数一覧.I) & M_変数一覧.TempBox(j) & "[@]"
         Next
         ' Strips the three characters of the trailing "[@]". A finished entry reads, for example,
