@@ -39,7 +39,7 @@ Public Class F_配分
         ' Lab_コントロール数, so the loop below must come after this line.
         Combo_項目.SelectedItem = TempBox3(0)
 
-        For idx As Integer = 1 To CInt(Lab_コントロール数.Text) - 1
+        For idx As Integer = 1 To CInt(Lab_コントロール数.Text)
 
             TextB(0) = Panel_項目対象.Controls("Text_項目_" & Format(idx, "00"))
             TextB(1) = Panel_項目対象.Controls("Text_人数_" & Format(idx, "00"))

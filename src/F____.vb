@@ -1063,12 +1063,12 @@ Public Class F_メイン
             '   区切り
             TempBox = Split(Haibun, ";")
             AndOr = ""
-            ' Index 0 of Haibun is skipped, and an element that is exactly "<@>" ends the list.
-            ' Each entry before it has the form "value1,value2<@>quota", for example "男<@>2".
+            ' Index 0 of Haibun is skipped, and an element that is exactly "<@>" (an empty row) is
+            ' passed over. Each other entry has the form "value1,value2<@>quota", for example "男<@>2".
             For I2 = 1 To UBound(TempBox)
-                '   値がディメンジョンであればセットデータは終了
+                '   値が空の行であれば次の行へ
                 If TempBox(I2) = "<@>" Then
-                    Exit For
+                    Continue For
                 End If
 
                 '   配分設定仮格納
@@ -1146,8 +1146,9 @@ Public Class F_メイン
 
                 Else
                     '   該当項目がない場合は配分値分から値がない項目を作る
-                    For J4 = 0 To L
+                    For J4 = 0 To L - 1
                         StrBox(H) = ""
+                        AndOr = AndOr & CStr(J4) & ";"
                         H += 1
                     Next J4
                 End If
@@ -1402,7 +1403,8 @@ Public Class F_メイン
 
             '   人物名を切り出す
             TempBox = Split(TempBox(0), "<@>")
-            TextB(1).Text = TempBox(1)
+            '   人数に届かず空いた行は空白
+            TextB(1).Text = If(UBound(TempBox) > 0, TempBox(1), "")
             '   同じものは選ばないようN/Aを設定
             IntBox(RndInt(2)) = -1
         Next I3
