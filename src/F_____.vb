@@ -5,7 +5,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub F_人物編集_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim J, K As Integer
+        Dim I, J, K As Integer
 
         ' Rows are cleared and columns trimmed back to the three designer columns, which ItemData
         ' then extends. The grid must start with at least three columns.
@@ -97,6 +97,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub F_人物編集_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Dim I, K As Integer
 
         '終了時に編集済の場合
         If Check_編集.Checked Then
@@ -375,12 +376,13 @@ Public Class F_人物編集
         If M_変数一覧.Str1 = "RowSort" Then Exit Sub  '行移動時以外ならば
         If M_変数一覧.Str1 = "Import" Then Exit Sub  'インポート時以外ならば
         Dim I As Integer
-        I = UBound(M_変数一覧.ItemData)
+        Dim TempBox() As String
         ' The ItemData entry for grid column c is at c + 1. An empty field 3 counts as IME-Dis,
-        ' and an unknown token leaves the mode unchanged.
-        M_変数一覧.I = e.ColumnIndex + 1
-        M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.I), ";")
-        Select Case M_変数一覧.TempBox(3)
+        ' and an unknown token leaves the mode unchanged. Locals, because the grid raises this
+        ' event while other procedures are using the shared I and TempBox.
+        I = e.ColumnIndex + 1
+        TempBox = Split(M_変数一覧.ItemData(I), ";")
+        Select Case TempBox(3)
             Case "IME-No"
                 DGV_人物.ImeMode = ImeMode.NoControl        'IME制御なし（前のを踏襲）
             Case "IME-On"
@@ -433,7 +435,7 @@ Public Class F_人物編集
             ' The grid reuses its editing text box, so the handler is removed first to avoid
             ' attaching it twice. It is added back only when field 4 holds a rule.
             RemoveHandler M_変数一覧.DGVTetxt.KeyPress, AddressOf DGV_人物_KeyPress                           'いったん制御解除
-            M_変数一覧.I = DGV_人物.CurrentCell.ColumnIndex
+            M_変数一覧.I = DGV_人物.CurrentCell.ColumnIndex + 1
             ' TempBox is left holding this split entry, and DGV_人物_KeyPress reads TempBox(4) at
             ' every keystroke. Anything that overwrites TempBox while the editor is open changes
             ' the rule that applies.
@@ -1193,6 +1195,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub TSMI_行の削除_Click(sender As Object, e As EventArgs) Handles TSMI_行の削除.Click
+        Dim I, J As Integer
         If DGV_人物.SelectedColumns.Count = 1 And DGV_人物.IsCurrentCellInEditMode Then
             MsgBox("ただいまセルの編集中です。" & vbNewLine &
                    "編集を完了しないと変更が反映されません", MsgBoxStyle.Exclamation, "【注意】")    '行の削除終了
@@ -1245,9 +1248,9 @@ Public Class F_人物編集
             M_変数一覧.Str1 = ""
             ReDim M_変数一覧.TempBox(0)
             M_変数一覧.I = 0
-            ' FileData is rebuilt from entries 0 to UBound - 1, skipping the deleted row's index.
-            ' The result ends with one extra slot that is left Nothing.
-            For I = 0 To UBound(M_変数一覧.FileData) - 1
+            ' FileData is rebuilt from every entry, skipping the deleted row's index. The result
+            ' ends with one extra slot that is left Nothing.
+            For I = 0 To UBound(M_変数一覧.FileData)
                 If I <> M_変数一覧.InsertIndex Then
                     M_変数一覧.TempBox(M_変数一覧.I) = M_変数一覧.FileData(I)
                     M_変数一覧.I = M_変数一覧.I + 1
@@ -1270,6 +1273,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub TSMI_項目の追加_編集_Click(sender As Object, e As EventArgs) Handles TSMI_項目の追加.Click, TSMI_項目の編集.Click
+        Dim I, J As Integer
         If DGV_人物.IsCurrentCellInEditMode Then
             MsgBox("ただいまセルの編集中です。" & vbNewLine &
                    "編集を完了しないと変更が反映されません", MsgBoxStyle.Exclamation, "【注意】")
@@ -1400,6 +1404,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub TSMI_項目の削除_Click(sender As Object, e As EventArgs) Handles TSMI_項目の削除.Click
+        Dim I As Integer
         If DGV_人物.IsCurrentCellInEditMode Then
             MsgBox("ただいまセルの編集中です。" & vbNewLine &
                    "編集を完了しないと変更が反映されません", MsgBoxStyle.Exclamation, "【注意】")
@@ -1442,7 +1447,7 @@ Public Class F_人物編集
         M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.InsertIndex), ";")
         ' Str1 = "Delete" keeps CellEnter quiet while the column is removed.
         DGV_人物.Columns.RemoveAt(M_変数一覧.InsertIndex)          'DataGridViewの列変数から列を削除
-        M_変数一覧.ItemData(M_変数一覧.InsertIndex) = ""
+        M_変数一覧.ItemData(M_変数一覧.InsertIndex + 1) = ""
 
         ReDim M_変数一覧.TempBox(0)                       '空の配列を宣言
         M_変数一覧.I = 0
@@ -1626,9 +1631,9 @@ Public Class F_人物編集
                 '▲-----Textボックスの場合の処理-----▼
                 M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & ";" & "Text" & ";" & ";"           'ヘッダの項目名取得後、種類を付加
                 'IME制御
-                M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & M_変数一覧.TempBox(I) & ";"
+                M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & M_変数一覧.TempBox(I + 1) & ";"
                 '入力規則
-                M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & M_変数一覧.TempBox2(I) & ";"
+                M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & M_変数一覧.TempBox2(I + 1) & ";"
                 'TextCell長制限
                 M_変数一覧.TextCol = CType(M_変数一覧.ColType, DataGridViewTextBoxColumn)        'キャスト先をTextColに設定
                 ' MaxInputLength is 32767 when no limit was set, so that number is written for
@@ -1644,9 +1649,8 @@ Public Class F_人物編集
                 For J = 0 To M_変数一覧.ComCell.Items.Count - 1
                     M_変数一覧.Str1 = M_変数一覧.Str1 & M_変数一覧.ComCell.Items(J).ToString() & ","
                 Next
-                ' Mid with a negative length throws, so a combo column needs at least one item
-                ' here.
-                M_変数一覧.Str1 = Mid(M_変数一覧.Str1, 1, Len(M_変数一覧.Str1) - 1)
+                ' Drops the trailing ","; a combo column with no items keeps an empty list.
+                If M_変数一覧.Str1 <> "" Then M_変数一覧.Str1 = Mid(M_変数一覧.Str1, 1, Len(M_変数一覧.Str1) - 1)
                 ' Combo entries leave IME, rule and length empty. Example:
                 ' "性別;Combo;男,女,両性,無性,不明;;;;True".
                 M_変数一覧.ItemData(I + 1) = M_変数一覧.ItemData(I + 1) & M_変数一覧.Str1 & ";;;;"
@@ -1663,6 +1667,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Sub SaveItemData()
+        Dim I As Integer
         ' DataPath is joined without a separator, so it must end with one. Encoding.Default is the
         ' system ANSI code page, and the file is overwritten each time.
         M_変数一覧.MyFile = M_変数一覧.DataPath & "ItemData.txt"
@@ -1709,7 +1714,7 @@ Public Class F_人物編集
 
     Sub ReadItemAndDeployment()
 
-        Dim J, K As Integer
+        Dim I, J, K As Integer
         With DGV_人物
 
             J = UBound(M_変数一覧.ItemData)
@@ -1921,6 +1926,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Sub CheckDGVWithName()                  'データグリッドビューで名前と作品名が一致する行の色を変える
+        Dim I As Integer
         ' Every row, the placeholder included, is reset to white first, so removing a duplicate
         ' also removes its colour.
         For I = 0 To DGV_人物.RowCount - 1

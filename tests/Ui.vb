@@ -29,8 +29,9 @@ Friend Module Ui
                                 End Try
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
         t.Start()
-        t.Join()
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the program hung")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
         Return folder
     End Function
@@ -82,7 +83,7 @@ Friend Module Ui
         Dim timer As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    If thrown IsNot Nothing AndAlso problem Is Nothing Then problem = thrown
-                                   If problem Is Nothing AndAlso DateTime.Now > deadline Then problem = New TimeoutException("a window stayed open")
+                                   If problem Is Nothing AndAlso DateTime.Now > deadline Then problem = New TimeoutException("a window stayed open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(x) Not before.Contains(x)).Select(Function(x) x.Name & " " & x.Text)))
                                    If problem IsNot Nothing Then
                                        closeNew()
                                        Return
@@ -91,6 +92,9 @@ Friend Module Ui
                                        For Each f In Application.OpenForms.Cast(Of Form).ToList()
                                            If seen.Contains(f) OrElse Not f.Visible Then Continue For
                                            seen.Add(f)
+                                           ' A dialog closed is only hidden, and may be shown again.
+                                           Dim form = f
+                                           AddHandler f.VisibleChanged, Sub() If Not form.Visible Then seen.Remove(form)
                                            Dim text = MessageText(f)
                                            If text IsNot Nothing Then messages.Add(text)
                                            If queue.Count = 0 Then Throw New InvalidOperationException("unanswered window: " & f.Text & " " & text)
