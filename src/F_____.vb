@@ -816,6 +816,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub TSMI_インポート_Click(sender As Object, e As EventArgs) Handles TSMI_インポート.Click
+        Dim I, J As Integer
         ReDim M_変数一覧.StrBox(1)
         M_変数一覧.StrBox(0) = "CSV"
         ReadAct()

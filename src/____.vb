@@ -16,7 +16,8 @@ Public Class F_人物項目
         Combo_項目種類.Enabled = True
 
 
-        If Str1 = "項目追加" Then
+        ' An import adds a column from the same defaults, then names it after the CSV header.
+        If Str1 = "項目追加" Or Str1 = "Import" Then
             Text_項目名.Text = ""
             Combo_項目種類.SelectedIndex = 0  'テキストボックスに設定
             Text_データ内容.Text = ""
@@ -81,7 +82,8 @@ Public Class F_人物項目
             If TempBox(5) <> "" Then NumUD_桁数.Value = CInt(TempBox(5))
 
 
-        ElseIf Str1 = "Import" Then
+        End If
+        If Str1 = "Import" Then
             Text_項目名.Text = TempBox3(0)
             Text_項目名.Enabled = False
 

@@ -137,6 +137,22 @@ Friend Module Ui
         Return CStr(field.GetValue(f))
     End Function
 
+    ''' <summary>An answer for Mono's open-file dialog: types the path as a user does and presses Open.</summary>
+    Friend Function ChooseFile(path As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.Text = "").Text = path
+                   f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>An answer for an InputBox: types text and presses OK.</summary>
+    Friend Function TypeInto(text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of TextBox).First().Text = text
+                   f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+               End Sub
+    End Function
+
     ''' <summary>An answer that closes a MsgBox or a dialog with the given result.</summary>
     Friend Function Reply(result As DialogResult) As Action(Of Form)
         Return Sub(f) f.DialogResult = result
