@@ -686,11 +686,13 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub DGV_人物_DragDrop(sender As Object, e As DragEventArgs) Handles DGV_人物.DragDrop
-        ' Str1 = "RowSort" makes CellEndEdit and CellEnter ignore the cell writes below.
-        M_変数一覧.Str1 = "RowSort"
+        Dim I, J, K As Integer
         If M_変数一覧.J = -1 Then                           '場所がDataGridViewの枠外ならば
             Exit Sub
         End If
+        ' Str1 = "RowSort" makes CellEndEdit and CellEnter ignore the cell writes below, until the
+        ' end of this handler.
+        M_変数一覧.Str1 = "RowSort"
         If M_変数一覧.J = DGV_人物.RowCount Then
 
             '▲-----データによって右下シートの行が表示されている場合の対策-----▼
@@ -768,6 +770,7 @@ Public Class F_人物編集
         End If
         DGV_人物.Rows(M_変数一覧.J).Selected = True
         DGV_人物.CurrentCell = DGV_人物.Item(0, M_変数一覧.J)
+        M_変数一覧.Str1 = ""
         Check_行ソート.Checked = True
         Check_編集.Checked = True
     End Sub
@@ -1038,18 +1041,7 @@ Public Class F_人物編集
 
         '▲-----登録の確定-----▼
 
-        If DGV_人物.RowCount > 1 Then                            'データが一行でもあれば
-            ReDim Preserve M_変数一覧.FileData(DGV_人物.RowCount - 2)
-            For I = 0 To DGV_人物.RowCount - 2                      '行数分繰り返し
-                M_変数一覧.Str1 = ""
-                For C As Integer = 0 To DGV_人物.ColumnCount - 1            '列数分繰り返し
-                    M_変数一覧.Str1 =
-                        M_変数一覧.Str1 & DGV_人物.Columns(C).HeaderText & "<@>" & DGV_人物(C, I).Value & ";"
-                Next C
-                M_変数一覧.Str1 = Mid(M_変数一覧.Str1, 1, Len(M_変数一覧.Str1) - 1)
-                M_変数一覧.FileData(I) = M_変数一覧.Str1
-            Next
-        End If
+        ReMakeMonData2()
         UBound(M_変数一覧.FileData)
         Check_編集.Checked = True
     End Sub
@@ -1516,6 +1508,7 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub TSMI_行列の並べ替え_Click(sender As Object, e As EventArgs) Handles TSMI_列の並べ替え.Click, TSMI_行の並べ替え.Click, TSMI_画面上でソート.Click
+        Dim I As Integer
 
         If sender.name = "TSMI_列の並べ替え" Then
             'チェックボックスの状態を反転
@@ -1904,18 +1897,21 @@ Public Class F_人物編集
     '=========================MonData再作成（表示並び替えソート時）=========================
     '=========================================================================================
     Sub ReMakeMonData2()
-        ' Reverses FileData in place, trailing Nothing slots included. Example: {a, b, c} becomes
-        ' {c, b, a}. Only FileData is read, not the sorted grid.
-        ReDim M_変数一覧.TempBox(UBound(M_変数一覧.FileData))
-
-        M_変数一覧.I = 0
-        For I = UBound(M_変数一覧.FileData) To 0 Step -1
-            M_変数一覧.TempBox(M_変数一覧.I) = M_変数一覧.FileData(I)
-            M_変数一覧.I = M_変数一覧.I + 1
-        Next
-        For I = 0 To UBound(M_変数一覧.FileData)
-            M_変数一覧.FileData(I) = M_変数一覧.TempBox(I)
-        Next
+        ' Rebuilds FileData from the grid, one record per data row in the order the rows are shown,
+        ' so that FileData(i) is grid row i again after a sort or an import.
+        Dim I As Integer
+        If DGV_人物.RowCount > 1 Then                            'データが一行でもあれば
+            ReDim Preserve M_変数一覧.FileData(DGV_人物.RowCount - 2)
+            For I = 0 To DGV_人物.RowCount - 2                      '行数分繰り返し
+                M_変数一覧.Str1 = ""
+                For C As Integer = 0 To DGV_人物.ColumnCount - 1            '列数分繰り返し
+                    M_変数一覧.Str1 =
+                        M_変数一覧.Str1 & DGV_人物.Columns(C).HeaderText & "<@>" & DGV_人物(C, I).Value & ";"
+                Next C
+                M_変数一覧.Str1 = Mid(M_変数一覧.Str1, 1, Len(M_変数一覧.Str1) - 1)
+                M_変数一覧.FileData(I) = M_変数一覧.Str1
+            Next
+        End If
     End Sub
 
     '=======================================================================================
