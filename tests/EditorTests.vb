@@ -117,7 +117,7 @@ Public Class EditorTests
 
     Private Shared Function Refused(editor As F_人物編集, key As Char) As Boolean
         Dim args As New KeyPressEventArgs(key)
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.DGV_人物.EditingControl, {args})
+        Raise(editor.DGV_人物.EditingControl, "OnKeyPress", args)
         Return args.Handled
     End Function
 

@@ -60,10 +60,9 @@ Public Class MainFormTests
                         Assert.Null(ItemRow(main, 3))
 
                         ItemRow(main, 1).Select()
-                        Dim onKeyDown = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                        onKeyDown.Invoke(ItemRow(main, 1), {New KeyEventArgs(Keys.Down)})
+                        Raise(ItemRow(main, 1), "OnKeyDown", New KeyEventArgs(Keys.Down))
                         Assert.Same(ItemRow(main, 2), main.ActiveControl)
-                        onKeyDown.Invoke(ItemRow(main, 2), {New KeyEventArgs(Keys.Up)})
+                        Raise(ItemRow(main, 2), "OnKeyDown", New KeyEventArgs(Keys.Up))
                         Assert.Same(ItemRow(main, 1), main.ActiveControl)
                     End Sub)
     End Sub

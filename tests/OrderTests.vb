@@ -8,11 +8,6 @@ Public Class OrderTests
             "名前<@>B;作品名<@>W1;性別<@>男;血液型<@>B"}) & vbCrLf, Text.Encoding.Default)
     End Sub
 
-    ''' <summary>Calls the grid's protected On… method, as the window system does for an event.</summary>
-    Private Shared Sub Raise(g As DataGridView, name As String, args As EventArgs)
-        GetType(DataGridView).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(g, {args})
-    End Sub
-
     Private Shared Function Names(folder As String) As String()
         Return EditorTests.Column(folder, 0).Select(Function(f) f.Substring(f.IndexOf("<@>") + 3)).ToArray()
     End Function

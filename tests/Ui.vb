@@ -137,6 +137,11 @@ Friend Module Ui
         Return CStr(field.GetValue(f))
     End Function
 
+    ''' <summary>Calls a control's protected On… method, as the window system does for an event.</summary>
+    Friend Sub Raise(c As Control, name As String, args As EventArgs)
+        c.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(c, {args})
+    End Sub
+
     ''' <summary>An answer for Mono's open-file dialog: types the path as a user does and presses Open.</summary>
     Friend Function ChooseFile(path As String) As Action(Of Form)
         Return Sub(f)
