@@ -252,7 +252,17 @@ Public Class F_履歴
 
         I = List_履歴一覧.SelectedIndex
 
-        GetDataForVariable()
+        '   名前だけを置き換え、値（配分ではコンボ内容も）はそのまま残す
+        TempBox = Split(TempBox3(I), ";", , vbBinaryCompare)
+        TempBox2 = Split(TempBox(0), "<@>", , vbBinaryCompare)
+        TempBox2(0) = Text_保存名.Text
+        TempBox(0) = Join(TempBox2, "<@>")
+        TempBox3(I) = Join(TempBox, ";")
+        If KouHai <> "Haibun" Then
+            HistBox(I) = TempBox3(I)
+        Else
+            HaibunHist(I) = TempBox3(I)
+        End If
 
         List_履歴一覧.Items.Item(CInt(I)) = Text_保存名.Text
 

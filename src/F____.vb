@@ -39,7 +39,7 @@ Public Class F_メイン
                         FileData(I) = Str1
                         I += 1
                         ' The array always keeps one spare slot after the last entry read. The
-                        ' spare is dropped after the loop.
+                        ' spare is dropped after the loop, unless it is the only slot.
                         ReDim Preserve FileData(I)
 
                         '   人物一覧に吐き出し
@@ -57,8 +57,10 @@ Public Class F_メイン
             End Using
 
             '   読込集計
-            I -= 1
-            ReDim Preserve FileData(I)
+            If I > 0 Then
+                I -= 1
+                ReDim Preserve FileData(I)
+            End If
 
         Else
             '   登録人物ファイル作成
@@ -287,7 +289,7 @@ Public Class F_メイン
                 ' Scrolling shifts control positions, so the stored PosY can fall below zero. It
                 ' is then taken again from the row above.
                 If PosY < 0 Then
-                    TextB(2) = Panel_項目対象.Controls("Text_項目_" & NumUD_コントロール数.Value - 1)
+                    TextB(2) = Panel_項目対象.Controls("Text_項目_" & Format(NumUD_コントロール数.Value - 1, "00"))
                     PosY = TextB(2).Top + 27
                 End If
             End If
@@ -425,7 +427,12 @@ Public Class F_メイン
                 ' Each assignment raises Text_項目_TextChanged. When the row written is the current
                 ' last row, that handler adds the next row, so the row the following pass writes
                 ' to already exists. For example, overwriting with three values fills rows 01, 02
-                ' and 03 and leaves a new blank row 04.
+                ' and 03 and leaves a new blank row 04. An empty value raises nothing, so the row
+                ' after it is made here.
+                If Text1 Is Nothing Then
+                    MakeAndAddForPanelControl()
+                    Text1 = Panel_項目対象.Controls("Text_項目_" & Format(I, "00"))
+                End If
                 Text1.Text = AtaiBox(I2)
             Next I2
             ' Moves the cursor to the trailing blank row.

@@ -115,10 +115,18 @@ Public Class DistributionTests
                                     InDistribution(main, Sub(d)
                                                              TypeSplit(d, "男", "2", "女", "1")
                                                              d.Bt_配分保存.PerformClick()
+                                                             ' Renamed while other counts are typed: the entry keeps its own.
+                                                             TypeSplit(d, "男", "1", "女", "2")
+                                                             d.Bt_配分保存.PerformClick()
                                                          End Sub,
                                                    MainFormTests.InHistory(Sub(h)
-                                                                               h.Text_保存名.Text = "h1"
+                                                                               h.Text_保存名.Text = "h0"
                                                                                h.Bt_保存.PerformClick()
+                                                                           End Sub),
+                                                   MainFormTests.InHistory(Sub(h)
+                                                                               h.List_履歴一覧.SelectedIndex = 0
+                                                                               h.Text_保存名.Text = "h1"
+                                                                               h.Bt_編集.PerformClick()
                                                                            End Sub))
                                     Assert.Equal({"h1<@>性別;男<@>2;女<@>1;<@>;<@>;<@>"}, MainFormTests.Lines(folder & "HaibunHistFile.txt"))
                                 End Sub, AddressOf WritePeople)

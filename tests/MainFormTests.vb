@@ -47,6 +47,14 @@ Public Class MainFormTests
         Dim empty = RunOnFolder(Sub(folder) Assert.Equal(0, StartMain().List_対象人物一覧.Items.Count))
         Assert.Equal({"HaibunHistFile.txt", "HistFile.txt", "ItemData.txt", "MonData.txt"}, Directory.GetFiles(empty).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n, StringComparer.Ordinal))
         Assert.Equal("名前;Text;;IME-Hira;;;True", File.ReadAllLines(empty & "ItemData.txt", Text.Encoding.Default)(1))
+
+        ' A second start on the files the first one wrote.
+        RunOnFolder(Sub(folder)
+                        Dim main = StartMain()
+                        main.OP_選択.Checked = True
+                        Assert.Equal({"抜き出し対象が存在しません"}, Answering(Sub() main.Bt_条件設定.PerformClick(), Reply(DialogResult.OK)))
+                    End Sub,
+                    Sub(folder) Array.ForEach(Directory.GetFiles(empty), Sub(f) File.Copy(f, folder & Path.GetFileName(f))))
     End Sub
 
     <Fact>
@@ -64,6 +72,15 @@ Public Class MainFormTests
                         Assert.Same(ItemRow(main, 2), main.ActiveControl)
                         Raise(ItemRow(main, 2), "OnKeyDown", New KeyEventArgs(Keys.Up))
                         Assert.Same(ItemRow(main, 1), main.ActiveControl)
+
+                        ' Cleared from the bottom after the panel was scrolled down.
+                        TypeItems(main, Enumerable.Range(1, 20).Select(Function(n) "r" & n).ToArray())
+                        main.Panel_項目対象.AutoScrollPosition = New Point(0, 10000)
+                        ItemRow(main, 21).Text = "r21"
+                        For n = 21 To 2 Step -1
+                            ItemRow(main, n).Text = ""
+                        Next
+                        Assert.Equal({"r1", ""}, ItemTexts(main))
                     End Sub)
     End Sub
 
@@ -90,7 +107,8 @@ Public Class MainFormTests
                                   Reply(DialogResult.Yes))
                         Assert.Equal({"one;c;b"}, Lines(hist))
 
-                        ' Chosen, then saved under a new name; then the first renamed, the new one deleted.
+                        ' Chosen, then saved under a new name; then the first renamed (its values stay), the new one deleted.
+                        ItemRow(main, 2).Text = "d"
                         Answering(Sub() main.Bt_項目保存.PerformClick(),
                                   InHistory(Sub(h)
                                                 h.List_履歴一覧.SelectedIndex = 0
@@ -100,7 +118,7 @@ Public Class MainFormTests
                                                 h.Text_保存名.Text = "uno"
                                                 h.Bt_編集.PerformClick()
                                             End Sub))
-                        Assert.Equal({"uno;c;b", "two;c;b"}, Lines(hist))
+                        Assert.Equal({"uno;c;b", "two;c;d"}, Lines(hist))
                         Answering(Sub() main.Bt_項目保存.PerformClick(),
                                   InHistory(Sub(h)
                                                 h.List_履歴一覧.SelectedIndex = 1
@@ -132,13 +150,13 @@ Public Class MainFormTests
                                                              End Sub))
                                      End Sub
                         expand(DialogResult.Yes)
-                        Assert.Equal({"p", "q", ""}, ItemTexts(main))
+                        Assert.Equal({"p", "", "q", ""}, ItemTexts(main))
                         expand(DialogResult.No)
-                        Assert.Equal({"p", "q", "p", "q", ""}, ItemTexts(main))
+                        Assert.Equal({"p", "", "q", "p", "", "q", ""}, ItemTexts(main))
                     End Sub,
                     Sub(folder)
                         WritePeople(folder)
-                        File.WriteAllText(folder & "HistFile.txt", "set1;p;q" & vbCrLf)
+                        File.WriteAllText(folder & "HistFile.txt", "set1;p;;q" & vbCrLf)
                     End Sub)
     End Sub
 
