@@ -874,6 +874,7 @@ Public Class F_人物編集
                     M_変数一覧.Str2 = "False"
                     ReDim M_変数一覧.TempBox3(0)
                     M_変数一覧.TempBox3(0) = M_変数一覧.TempBox(I)
+                    M_変数一覧.EndFG = False
                     F_人物項目.ShowDialog()
                     UBound(M_変数一覧.ItemData)
                     If M_変数一覧.EndFG Then
@@ -921,6 +922,7 @@ Public Class F_人物編集
         '▲-----項目にそってのデータの読み取り-----▼
 
         M_変数一覧.BtValuse = ""
+        M_変数一覧.Jouken = New String() {"", ""}                        '取り込みごとに選択なしから始める
         For J = 1 To UBound(M_変数一覧.StrBox)
 
             '項目名によるデータの分割を行いTempBoxにセット
@@ -1004,8 +1006,8 @@ Public Class F_人物編集
             ' Each data line needs at least as many fields as the header line. Columns the user
             ' declined to add are skipped.
             For I3 As Integer = 0 To UBound(M_変数一覧.TempBox2)
-                ' "終了" stops writing for this line and all following lines; those lines are still
-                ' read but change nothing.
+                ' "終了" stops writing for this line, and with "全て適用" for all following lines;
+                ' those lines are still read but change nothing.
                 If M_変数一覧.Jouken(1) = "終了" Then Exit For
                 M_変数一覧.ColType = DGV_人物.Columns("Col_" & M_変数一覧.TempBox2(I3))
                 If M_変数一覧.ColType Is Nothing = False Then
@@ -1036,6 +1038,8 @@ Public Class F_人物編集
                 End If
 
             Next I3
+            '「1つずつ」の選択はこの行だけに適用する
+            If M_変数一覧.Jouken(0) <> "全て適用" Then M_変数一覧.Jouken = New String() {"", ""}
         Next J
         CheckDGVWithName()
 
@@ -1768,7 +1772,7 @@ Public Class F_人物編集
                         ' Copied text is cut to the new length limit. Example: a limit of 5 turns
                         ' "ABCDEFG" into "ABCDE". A non-numeric or empty limit copies the text
                         ' unchanged.
-                        If IsNumeric(M_変数一覧.TempBox(5)) AndAlso M_変数一覧.Str1.Length > CInt(M_変数一覧.TempBox(5)) Then
+                        If IsNumeric(M_変数一覧.TempBox(5)) AndAlso Len(M_変数一覧.Str1) > CInt(M_変数一覧.TempBox(5)) Then
                             M_変数一覧.Str1 = Mid(M_変数一覧.Str1, 1, M_変数一覧.TempBox(5))
                         End If
                         .Rows(I).Cells(M_変数一覧.J).Value = M_変数一覧.Str1

@@ -102,7 +102,7 @@ Public Class EditorTests
     End Sub
 
     ''' <summary>An answer for F_人物項目: fills it and presses its add (or edit) button.</summary>
-    Friend Shared Function ColumnForm(name As String, Optional values As String = Nothing, Optional intRule As Boolean = False) As Action(Of Form)
+    Friend Shared Function ColumnForm(name As String, Optional values As String = Nothing, Optional intRule As Boolean = False, Optional digits As Integer = 0) As Action(Of Form)
         Return Sub(f)
                    Dim p = DirectCast(f, F_人物項目)
                    p.Text_項目名.Text = name
@@ -111,6 +111,7 @@ Public Class EditorTests
                        p.Text_データ内容.Text = values
                    End If
                    If intRule Then p.OP_数字のみ少数なし.Checked = True
+                   If digits > 0 Then p.NumUD_桁数.Value = digits
                    p.Bt_追加.PerformClick()
                End Sub
     End Function
@@ -145,10 +146,10 @@ Public Class EditorTests
                                                           Assert.False(Refused(editor, "1"c))
                                                           g.CancelEdit()
                                                       End Sub,
-                                        ColumnForm("年齢", intRule:=True), ColumnForm("趣味", "碁,将棋"), ColumnForm("歳"),
+                                        ColumnForm("年齢", intRule:=True, digits:=3), ColumnForm("趣味", "碁,将棋"), ColumnForm("歳"),
                                         Reply(DialogResult.Yes), Reply(DialogResult.OK), Reply(DialogResult.OK))
                         Assert.Equal({"名前は削除できません", "作品名項目は削除できません"}.Select(Function(m) m.Replace("名前は", "名前項目は")), messages.Skip(1))
-                        Assert.Equal({"名前;Text;;IME-Hira;;32767;False", "作品名;Combo;W1,W2;;;;False", "性別;Combo;男,女,両性,無性,不明;;;;False", "歳;Text;;IME-Dis;Int;32767;False", "趣味;Combo;碁,将棋;;;;False"}, MainFormTests.Lines(folder & "ItemData.txt").Skip(1))
+                        Assert.Equal({"名前;Text;;IME-Hira;;32767;False", "作品名;Combo;W1,W2;;;;False", "性別;Combo;男,女,両性,無性,不明;;;;False", "歳;Text;;IME-Dis;Int;3;False", "趣味;Combo;碁,将棋;;;;False"}, MainFormTests.Lines(folder & "ItemData.txt").Skip(1))
                         Assert.Equal("名前<@>A;作品名<@>W1;性別<@>男;歳<@>;趣味<@>", MainFormTests.Lines(folder & "MonData.txt")(0))
                     End Sub, AddressOf WriteFolder)
     End Sub

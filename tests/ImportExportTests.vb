@@ -34,6 +34,12 @@ Public Class ImportExportTests
                                Reply(DialogResult.Yes), Sub(f) DirectCast(f, F_人物項目).Bt_追加.PerformClick())
                         Assert.Equal("身長;Text;;IME-Non;;32767;False", MainFormTests.Lines(folder & "ItemData.txt").Last())
                         Assert.Equal({"名前<@>D;作品名<@>W1;性別<@>女;血液型<@>;身長<@>", "名前<@>F;作品名<@>W1;性別<@>;血液型<@>;身長<@>170"}, MainFormTests.Lines(folder & "MonData.txt").Skip(4).Where(Function(l) l.StartsWith("名前<@>D") OrElse l.StartsWith("名前<@>F")))
+
+                        ' An unknown header answered Yes, then its column form closed without adding.
+                        Import(main, folder, "名前,血液型,趣味" & vbCrLf & "Mia,A,Chess" & vbCrLf,
+                               Reply(DialogResult.Yes), Sub(f) f.Close())
+                        Assert.DoesNotContain(MainFormTests.Lines(folder & "ItemData.txt"), Function(l) l.StartsWith("趣味;"))
+                        Assert.Equal("名前<@>Mia;作品名<@>;性別<@>;血液型<@>A;身長<@>", MainFormTests.Lines(folder & "MonData.txt").Last())
                     End Sub, AddressOf EditorTests.WriteFolder)
     End Sub
 
@@ -43,15 +49,25 @@ Public Class ImportExportTests
                         Dim main = StartMain()
                         Import(main, folder, "名前,作品名,性別" & vbCrLf & "A,W2,女" & vbCrLf & "B,W1,男" & vbCrLf & "C,W2,女" & vbCrLf & "D,W1,男" & vbCrLf,
                                Decide("追加"), Decide("上書き", target:=0), Decide("しない"))
-                        Assert.Equal({"A/W1/男", "B/W1/男", "C/W1/男", "C/W1/男", "A/W2/女"}, People(folder))
+                        Assert.Equal({"A/W1/男", "B/W1/男", "C/W1/男", "C/W1/男", "A/W2/女", "D/W1/男"}, People(folder))
 
                         Import(main, folder, "名前,作品名,性別" & vbCrLf & "B,W2,女" & vbCrLf & "A,W1,女" & vbCrLf & "Z,W1,男" & vbCrLf,
                                Decide("追加", all:=True))
-                        Assert.Equal({"A/W1/男", "B/W1/男", "C/W1/男", "C/W1/男", "A/W2/女", "B/W2/女", "A/W1/女", "Z/W1/男"}, People(folder))
+                        Assert.Equal({"A/W1/男", "B/W1/男", "C/W1/男", "C/W1/男", "A/W2/女", "D/W1/男", "B/W2/女", "A/W1/女", "Z/W1/男"}, People(folder))
+
+                        ' Two imports in one session: stopping for all lines holds for the first only.
+                        File.WriteAllText(folder & "in.csv", "名前,作品名,性別" & vbCrLf & "A,W3,男" & vbCrLf & "B,W3,女" & vbCrLf & "Y,W1,女" & vbCrLf, Text.Encoding.Default)
+                        File.WriteAllText(folder & "in2.csv", "名前,作品名,性別" & vbCrLf & "Y,W1,女" & vbCrLf, Text.Encoding.Default)
+                        EditorTests.InEditor(main, Sub(editor)
+                                                       editor.TSMI_インポート.PerformClick()
+                                                       editor.TSMI_インポート.PerformClick()
+                                                       editor.TSMI_保存.PerformClick()
+                                                   End Sub, ChooseFile(folder & "in.csv"), Decide("しない", all:=True), ChooseFile(folder & "in2.csv"))
+                        Assert.Equal("Y/W1/女", People(folder).Last())
 
                         Dim messages = Import(main, folder, "", Reply(DialogResult.OK))
                         Assert.Equal({"読み込みデータがありません"}, messages)
-                        Assert.Equal(8, People(folder).Length)
+                        Assert.Equal(10, People(folder).Length)
                     End Sub, AddressOf EditorTests.WriteFolder)
     End Sub
 
