@@ -1519,7 +1519,7 @@ Public Class F_人物編集
             TSMI_列の並べ替え.Checked = Not (TSMI_列の並べ替え.Checked)
             TSMI_行の並べ替え.Checked = False   '行並べ替えのチェックを外す
             TSMI_画面上でソート.Checked = False     '画面上ソートのチェックを外す
-            TSMI_画面上でソート.Enabled = Not (TSMI_画面上でソート.Enabled)
+            TSMI_画面上でソート.Enabled = Not (TSMI_列の並べ替え.Checked)
             If TSMI_列の並べ替え.Checked = True Then     '列並べ替えが有効ならば
                 DGV_人物.AllowUserToOrderColumns = True
             End If
@@ -1571,6 +1571,10 @@ Public Class F_人物編集
                         If M_変数一覧.ItemData(I) = "" Then Exit For                       '空データならば終了
                         M_変数一覧.I = I
                         ReadItemAndDeployment()                            '各データを展開
+                    Next
+                    For I = 1 To UBound(M_変数一覧.ItemData)                                    '列固定をLoadと同じく反映
+                        M_変数一覧.TempBox = Split(M_変数一覧.ItemData(I), ";")
+                        DGV_人物.Columns(I - 1).Frozen = M_変数一覧.TempBox(6)
                     Next
 
                     For I = 0 To UBound(M_変数一覧.FileData)            'データがある場合

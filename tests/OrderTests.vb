@@ -84,8 +84,26 @@ Public Class OrderTests
                                                        editor.TSMI_列の並べ替え.PerformClick()
                                                        Assert.Equal({"名前", "作品名", "血液型", "性別"}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
                                                        Assert.Equal({"O", "男"}, {g(2, 0).Value, g(3, 0).Value})
+                                                       Assert.Equal({True, True, False, False}, g.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Frozen))
                                                    End Sub)
                         Assert.Equal({"名前", "作品名", "血液型", "性別"}, MainFormTests.Lines(folder & "ItemData.txt").Skip(1).Select(Function(l) l.Split(";"c)(0)))
+                    End Sub, Sub(folder)
+                                 ' 名前 and 作品名 frozen.
+                                 WriteFolder(folder)
+                                 File.WriteAllText(folder & "ItemData.txt", EditorTests.Items.Replace("IME-Hira;;;False", "IME-Hira;;;True").Replace("W1,W2;;;;False", "W1,W2;;;;True"), Text.Encoding.Default)
+                             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OnScreenSortFollowsTheModes()
+        RunOnFolder(Sub(folder)
+                        EditorTests.InEditor(StartMain(), Sub(editor)
+                                                              editor.TSMI_行の並べ替え.PerformClick()
+                                                              editor.TSMI_列の並べ替え.PerformClick()
+                                                              Assert.False(editor.TSMI_画面上でソート.Enabled)
+                                                              editor.TSMI_列の並べ替え.PerformClick()
+                                                              Assert.True(editor.TSMI_画面上でソート.Enabled)
+                                                          End Sub)
                     End Sub, AddressOf WriteFolder)
     End Sub
 
