@@ -143,11 +143,7 @@ Public Class DistributionTests
                                                                    h.Bt_確定.PerformClick()
                                                                End Sub))
                         Assert.Equal("FMM", Sexes(RunNames(main, 3)))
-                    End Sub, Sub(folder)
-                                 For Each f In Directory.GetFiles(saved)
-                                     File.Copy(f, folder & Path.GetFileName(f))
-                                 Next
-                             End Sub)
+                    End Sub, FilesOf(saved))
     End Sub
 
 End Class

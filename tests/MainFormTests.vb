@@ -53,8 +53,7 @@ Public Class MainFormTests
                         Dim main = StartMain()
                         main.OP_選択.Checked = True
                         Assert.Equal({"抜き出し対象が存在しません"}, Answering(Sub() main.Bt_条件設定.PerformClick(), Reply(DialogResult.OK)))
-                    End Sub,
-                    Sub(folder) Array.ForEach(Directory.GetFiles(empty), Sub(f) File.Copy(f, folder & Path.GetFileName(f))))
+                    End Sub, FilesOf(empty))
     End Sub
 
     <Fact>

@@ -47,6 +47,11 @@ Friend Module Ui
         OpenFD = New OpenFileDialog
     End Sub
 
+    ''' <summary>A prepare step for RunOnFolder: the files an earlier run left in folder, for the next start.</summary>
+    Friend Function FilesOf(folder As String) As Action(Of String)
+        Return Sub(target) Array.ForEach(Directory.GetFiles(folder), Sub(f) File.Copy(f, target & Path.GetFileName(f)))
+    End Function
+
     ''' <summary>The main form as the program starts it.</summary>
     Friend Function StartMain() As F_メイン
         Dim main = My.MyProject.Forms.F_メイン
