@@ -78,8 +78,9 @@ Public Class F_配分
                 End If
             Next
 
-            ' Removes the trailing comma added by the loop above.
-            TextB(0).Text = Mid(TextB(0).Text, 1, Len(TextB(0).Text) - 1)
+            ' Removes the trailing comma added by the loop above; a row whose values are all gone
+            ' stays empty.
+            If TextB(0).Text <> "" Then TextB(0).Text = Mid(TextB(0).Text, 1, Len(TextB(0).Text) - 1)
 
         Next
 
@@ -114,7 +115,7 @@ Public Class F_配分
 
         '選択された項目の情報を検索
         TempBox = (From item In ItemData
-                   Where item.StartsWith(Combo_項目.SelectedItem.ToString())).ToArray
+                   Where item.StartsWith(Combo_項目.SelectedItem.ToString() & ";")).ToArray
 
         ' An ItemData entry is "name;type;values" with values joined by ",". Example:
         ' "班;Combo;A,B,C" gives three rows.
@@ -260,16 +261,10 @@ Public Class F_配分
             For pos As Integer = 0 To List_項目データ一覧.SelectedItems.Count - 1
 
                 ' Each selected value is taken out of every other row, so a value sits in one row
-                ' only.
+                ' only. Whole values are compared, so "AB" stays when "A" moves.
                 Str2 = List_項目データ一覧.SelectedItems(pos)
 
-                If TextB(0).Text Like "*," & Str2 & "*" Then
-                    TextB(0).Text = Replace(TextB(0).Text, "," & Str2, "")
-                ElseIf TextB(0).Text Like Str2 & ",*" Then
-                    TextB(0).Text = Replace(TextB(0).Text, Str2 & ",", "")
-                ElseIf TextB(0).Text = Str2 Then
-                    TextB(0).Text = ""
-                End If
+                TextB(0).Text = Join(Split(TextB(0).Text, ",").Where(Function(v) v <> Str2).ToArray(), ",")
 
             Next
 
@@ -490,6 +485,9 @@ Public Class F_配分
             Panel_項目対象.Controls.Remove(TextB(0))
             Panel_項目対象.Controls.Remove(TextB(1))
             Panel_項目対象.Controls.Remove(Lab1)
+            TextB(0)?.Dispose()
+            TextB(1)?.Dispose()
+            Lab1?.Dispose()
         Next
 
         List_項目データ一覧.Items.Clear()
@@ -501,7 +499,8 @@ Public Class F_配分
     Public Sub MakeAndAddForPanelControl()
 
         If Panel_項目対象.Controls.Count > 11 Then
-            PosY2 = Panel_項目対象.Controls(Panel_項目対象.Controls.Count - 1).Top + 27
+            ' The last row's count box; its label sits 4 pixels lower.
+            PosY2 = Panel_項目対象.Controls(Panel_項目対象.Controls.Count - 2).Top + 27
         End If
 
         For idx As Integer = 0 To 1

@@ -1034,8 +1034,8 @@ Public Class F_メイン
             I = UBound(PuFileData)
             '   一致対象フラグ格納（コピー元から格納数分）
             ReDim FlgBox(I)
-            '   上限に設定項目の数を指定
-            RndInt(1) = NumUD_コントロール数.Value - 2
+            '   上限に設定項目の数を指定（人数を超える分の行は空白）
+            RndInt(1) = Math.Min(NumUD_コントロール数.Value - 2, I + 1)
             '   同一内容を配分分作成
             RandamIntGet()
             For I2 = 1 To UBound(IntBox)
@@ -1053,9 +1053,10 @@ Public Class F_メイン
 
             '   抽出結果を保管
             TempBox = Split(AndOr, ";")
-            ' IntBox becomes a 1-based identity map, for example three picks give {_, 0, 1, 2}.
-            ' RandamSetData then shuffles StrBox onto the rows through it.
-            ReDim IntBox(TempBox.Length)
+            ' IntBox becomes a 1-based identity map over the rows, for example three rows give
+            ' {_, 0, 1, 2}. RandamSetData then shuffles StrBox onto the rows through it, and rows
+            ' beyond the people drawn stay blank.
+            ReDim IntBox(StrBox.Length)
             For I2 = 1 To UBound(IntBox)
                 IntBox(I2) = I2 - 1
             Next I2
@@ -1095,9 +1096,9 @@ Public Class F_メイン
                 For I3 = 0 To UBound(TempBox2)
                     '   該当項目が存在するディメンジョンの内容を仮配列に移す
                     K = I3
-                    ' A candidate is any line holding "<@>" followed by the value, which matches
-                    ' any field whose value starts with that text. "男" also matches a value "男性".
-                    TempBox3 = PuFileData.Where(Function(item) item.Contains("<@>" & TempBox2(K))).ToArray()
+                    ' A candidate is a line whose field of the category (TempBox(0)) holds exactly
+                    ' the value, for example "性別<@>男" for 男; a value "男性" does not match.
+                    TempBox3 = PuFileData.Where(Function(item) (";" & item & ";").Contains(";" & TempBox(0) & "<@>" & TempBox2(K) & ";")).ToArray()
                     '   取り出した項目一覧から該当項目の一覧を移す
                     For J3 = 0 To UBound(TempBox3)
                         '   該当項目の要素を仮格納に移す
@@ -1210,6 +1211,7 @@ Public Class F_メイン
 
         ' Drawn 3 pixels lower so the text sits within the 23-pixel height set in MeasureItem.
         e.Graphics.DrawString(Str1, e.Font, MyBrush, New RectangleF(e.Bounds.X, e.Bounds.Y + 3, e.Bounds.Width, e.Bounds.Height))
+        MyBrush.Dispose()
         '   項目のフォーカス長方形を描く
         e.DrawFocusRectangle()
 
@@ -1353,6 +1355,7 @@ Public Class F_メイン
             End If
         Next I2
         List_対象人物一覧.HorizontalExtent = K
+        Grp.Dispose()
 
     End Sub
 

@@ -214,7 +214,7 @@ Public Class F_抜き出し条件
 
         ElseIf sender.name = "List_条件項目一覧" Then                   ' --- リストから項目一覧にカーソルが移動し、
             Me.Bt_追加.Enabled = False                                  ' --- 追加ボタンが無効になり、
-            Me.List_項目一覧.SelectedValue = False                      ' --- 項目一覧の選択が外れる
+            Me.List_項目一覧.SelectedIndex = -1                         ' --- 項目一覧の選択が外れる
         End If
     End Sub
 
@@ -249,16 +249,16 @@ Public Class F_抜き出し条件
         End If
 
         ' --- 種類別に並び順を入れる
-        M_変数一覧.TempBox = Split(M_変数一覧.ItemData(List_項目一覧.SelectedIndex + 1), ";")  ' 配列は最初が空なので選択されているアイテムに1を足す
+        M_変数一覧.TempBox = Split(M_変数一覧.ReadBox(List_項目一覧.SelectedIndex), ";")  ' ReadBoxは項目一覧と同じ並び（Text・Comboのみ）
 
         If M_変数一覧.TempBox(1) = "Text" Then      ' --- 並び順を入れる（項目設定[@]条件範囲[@]条件１[@]条件２...)
             ' Two trailing separators make Split give three fields: item data, an empty range and
             ' one empty condition. This is the shape Bt_設定 and Bt_決定 read.
-            M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.ItemData(List_項目一覧.SelectedIndex + 1) & "[@][@]"
+            M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.ReadBox(List_項目一覧.SelectedIndex) & "[@][@]"
         End If
 
         If M_変数一覧.TempBox(1) = "Combo" Then
-            M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.ItemData(List_項目一覧.SelectedIndex + 1) & "[@][@]"
+            M_変数一覧.TempBox2(M_変数一覧.I) = M_変数一覧.ReadBox(List_項目一覧.SelectedIndex) & "[@][@]"
         End If
 
     End Sub
@@ -451,9 +451,9 @@ Public Class F_抜き出し条件
                         M_変数一覧.AtaiBox = Split(M_変数一覧.TempBox3(i), "-")
                         ' Puts the smaller bound first, e.g. "50-10" is saved as "10-50".
                         If Val(M_変数一覧.AtaiBox(0)) > Val(M_変数一覧.AtaiBox(1)) Then
-                            M_変数一覧.Str1 = M_変数一覧.AtaiBox(0)
+                            M_変数一覧.Str2 = M_変数一覧.AtaiBox(0)
                             M_変数一覧.AtaiBox(0) = M_変数一覧.AtaiBox(1)
-                            M_変数一覧.AtaiBox(1) = M_変数一覧.Str1
+                            M_変数一覧.AtaiBox(1) = M_変数一覧.Str2
                             M_変数一覧.TempBox3(i) = M_変数一覧.AtaiBox(0) & "-" & M_変数一覧.AtaiBox(1)
                         End If
 

@@ -1,6 +1,7 @@
 Public Class ConditionTests
 
-    Private Const Items As String = "項目名;コントロール種類;データ内容;IME;入力規則;桁数;列固定" & vbCrLf & "名前;Text;;IME-Hira;;;True" & vbCrLf & "作品名;Combo;;;;;True" & vbCrLf & "性別;Combo;男,女;;;;True" & vbCrLf & "年齢;Text;;IME-Off;Int;;True" & vbCrLf
+    ' 写真 is neither Text nor Combo, so the dialog's item list leaves it out.
+    Private Const Items As String = "項目名;コントロール種類;データ内容;IME;入力規則;桁数;列固定" & vbCrLf & "名前;Text;;IME-Hira;;;True" & vbCrLf & "作品名;Combo;;;;;True" & vbCrLf & "性別;Combo;男,女;;;;True" & vbCrLf & "写真;Img;;;;;True" & vbCrLf & "年齢;Text;;IME-Off;Int;;True" & vbCrLf
 
     Private Shared Sub WriteFolder(folder As String)
         File.WriteAllText(folder & "ItemData.txt", Items, Text.Encoding.Default)
@@ -80,6 +81,15 @@ Public Class ConditionTests
                                                                        d.OP_And.Checked = True
                                                                        d.Bt_決定.PerformClick()
                                                                    End Sub))
+                        main.OP_全員.Checked = True
+                        ' Outside either range: 20 and 25 lie in both.
+                        Assert.Equal({"A", "B"}, Filter(main, Sub(d)
+                                                                 d.List_条件項目一覧.SelectedItem = "年齢"
+                                                                 d.Combo_条件範囲.SelectedItem = "以外"
+                                                                 d.Text_条件.Text = "10-50;20-30"
+                                                                 d.Bt_設定.PerformClick()
+                                                                 d.Bt_決定.PerformClick()
+                                                             End Sub))
                     End Sub, AddressOf WriteFolder)
     End Sub
 

@@ -88,6 +88,11 @@ Public Class DistributionTests
                                                  d.Bt_設定完了.PerformClick()
                                              End Sub)
                         Assert.Equal("-FF", Sexes(RunNames(main, 3)))
+                        InDistribution(main, Sub(d)
+                                                 TypeSplit(d, "両性", "3")
+                                                 d.Bt_設定完了.PerformClick()
+                                             End Sub)
+                        Assert.Equal("---", Sexes(RunNames(main, 3)))
                     End Sub, AddressOf WritePeople)
     End Sub
 
@@ -105,6 +110,35 @@ Public Class DistributionTests
                         Assert.Equal({"対象人数が結果項目数よりも少ないです。増やしてください", "リストに含まれる項目のみが使用可能です"}, messages)
                         Assert.Equal("", Haibun)
                     End Sub, AddressOf WritePeople)
+    End Sub
+
+    <Fact>
+    Public Sub RowsFollowTheChosenCategoryAndItsCurrentValues()
+        RunOnFolder(Sub(folder)
+                        Dim main = StartMain()
+                        MainFormTests.TypeItems(main, "x", "y", "z")
+                        InDistribution(main, Sub(d)
+                                                 ' 血液型詳細 comes first and begins with the name chosen.
+                                                 d.Combo_項目.SelectedItem = "血液型"
+                                                 Assert.Equal({"A", "B", "AB", "O"}, d.List_項目データ一覧.Items.Cast(Of String))
+                                                 d.List_項目データ一覧.SelectedItem = "A"
+                                                 d.Combo_項目データ一覧.SelectedIndex = 1
+                                                 d.Bt_追加.PerformClick()
+                                                 Assert.Equal({"B,AB,O", "A"}, {Row(d, 1).Text, Row(d, 2).Text})
+                                                 Count(d, 1).Text = "2"
+                                                 Count(d, 2).Text = "1"
+                                                 d.Bt_設定完了.PerformClick()
+                                             End Sub)
+                        ' A is taken out of the list in the people editor; reopened, its row is empty.
+                        EditorTests.InEditor(main, Sub(editor)
+                                                       editor.DGV_人物.CurrentCell = editor.DGV_人物("Col_血液型", 0)
+                                                       editor.TSMI_項目の編集.PerformClick()
+                                                   End Sub, EditorTests.ColumnForm("血液型", "B,AB,O"), Reply(DialogResult.Yes))
+                        InDistribution(main, Sub(d) Assert.Equal({"B,AB,O", "", "1"}, {Row(d, 1).Text, Row(d, 2).Text, Count(d, 2).Text}))
+                    End Sub, Sub(folder)
+                                 File.WriteAllText(folder & "ItemData.txt", EditorTests.Items.Replace("血液型;Combo;A,B,O", "血液型詳細;Text;;IME-Hira;;;False" & vbCrLf & "血液型;Combo;A,B,AB,O"), Text.Encoding.Default)
+                                 File.WriteAllText(folder & "MonData.txt", "名前<@>P;作品名<@>W1;性別<@>男;血液型詳細<@>;血液型<@>O" & vbCrLf, Text.Encoding.Default)
+                             End Sub)
     End Sub
 
     <Fact>

@@ -197,6 +197,11 @@ Public Class MainFormTests
                         main.Bt_実行.PerformClick()
                         Dim chosen = Enumerable.Range(1, 3).Select(Function(n) Assigned(main, n).Text).OrderBy(Function(s) s).ToArray()
                         Assert.Equal({"A", "B", "C"}, chosen)
+
+                        ' More rows than people: each person once, the row left over blank.
+                        TypeItems(main, "x", "y", "z", "w")
+                        main.Bt_実行.PerformClick()
+                        Assert.Equal({"", "A", "B", "C"}, Enumerable.Range(1, 4).Select(Function(n) Assigned(main, n).Text).OrderBy(Function(s) s))
                     End Sub, AddressOf WritePeople)
     End Sub
 
