@@ -130,12 +130,11 @@ Public Class F_人物編集
                 '▲-----削除した項目が復元可能である場合削除項目の復元（FileDataを含む）-----▼
 
                 If M_変数一覧.AddKoumoku(0) <> "" Then
-                    ' Removes the ItemData entry of each column the import added. Like matches by
-                    ' prefix and treats *, ?, # and [ in a name as pattern characters; only the
-                    ' first match per name is blanked.
+                    ' Removes the ItemData entry of each column the import added, found by its
+                    ' whole name; only the first match per name is blanked.
                     For I = 0 To UBound(M_変数一覧.AddKoumoku)
                         For K = 0 To UBound(M_変数一覧.ItemData)
-                            If M_変数一覧.ItemData(K) Like M_変数一覧.AddKoumoku(I) & "*" Then
+                            If Split(M_変数一覧.ItemData(K), ";")(0) = M_変数一覧.AddKoumoku(I) Then
                                 M_変数一覧.ItemData(K) = ""
                                 Exit For
                             End If
@@ -612,8 +611,10 @@ Public Class F_人物編集
     '=================================================================================================================================================
 
     Private Sub DGV_人物_MouseUp(sender As Object, e As MouseEventArgs) Handles DGV_人物.MouseUp
-        If TSMI_列の並べ替え.Checked Then
+        ' Only a left press sets I (MouseDown), and a press outside every column leaves it at -1.
+        If TSMI_列の並べ替え.Checked And e.Button = MouseButtons.Left And M_変数一覧.I >= 0 Then
             DGV_人物.Columns(M_変数一覧.I).HeaderCell.Style.BackColor = Color.FromArgb(240, 240, 240)
+            DGV_人物.Columns(M_変数一覧.I).DefaultCellStyle.BackColor = Color.Empty
         End If
         Cursor = Cursors.Arrow
         Timer_長押し.Stop()                     'タイマーストップ
@@ -631,6 +632,7 @@ Public Class F_人物編集
         End If
         M_変数一覧.I = M_変数一覧.KaisiNo                   'I 移動元列のインデックス
         DGV_人物.Columns(M_変数一覧.I).HeaderCell.Style.BackColor = Color.FromArgb(240, 240, 240)
+        DGV_人物.Columns(M_変数一覧.I).DefaultCellStyle.BackColor = Color.Empty
 
         M_変数一覧.J = DGV_人物.Columns(M_変数一覧.I).DisplayIndex    'J 配置位置
         M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.I + 1), ";")
@@ -712,6 +714,7 @@ Public Class F_人物編集
             ' rows above the last index.
             M_変数一覧.J = DGV_人物.Rows.Count - 1 - M_変数一覧.K       '挿入される行の位置
         End If
+        M_変数一覧.FLG = False
         If M_変数一覧.J < M_変数一覧.I Then                          '挿入により移動元の行が下にずれた場合
             M_変数一覧.I = M_変数一覧.I + M_変数一覧.K
             M_変数一覧.FLG = True

@@ -56,6 +56,14 @@ Public Class F_人物項目
 
             If TempBox(2) <> "" Then Text_データ内容.Text = TempBox(2)
 
+            ' Checking any rule but 規則なし fires OP_CheckedChanged, which forces IME to Disable, so
+            ' the rule is set before the stored IME is read.
+            If TempBox(4) = "" Then OP_規則なし.Checked = True
+            If TempBox(4) = "Double" Then OP_数字のみ少数あり.Checked = True
+            If TempBox(4) = "Int" Then OP_数字のみ少数なし.Checked = True
+            If TempBox(4) = "NumAndAlpha" Then OP_英数字.Checked = True
+            If TempBox(4) = "NumAndSlash" Then OP_日付.Checked = True
+
             If TempBox(3) = "IME-Non" Then Combo_IMEモード.SelectedIndex = 0
             If TempBox(3) = "IME-On" Then Combo_IMEモード.SelectedIndex = 1
             If TempBox(3) = "IME-Off" Then Combo_IMEモード.SelectedIndex = 2
@@ -67,14 +75,6 @@ Public Class F_人物項目
             ' This token must match the one written in Bt_追加_Click exactly, or the mode does not
             ' round-trip.
             If TempBox(3) = "IME-PlphaFull" Then Combo_IMEモード.SelectedIndex = 8
-
-            ' Checking any rule but 規則なし fires OP_CheckedChanged, which forces IME to Disable and
-            ' overwrites the value read just above.
-            If TempBox(4) = "" Then OP_規則なし.Checked = True
-            If TempBox(4) = "Double" Then OP_数字のみ少数あり.Checked = True
-            If TempBox(4) = "Int" Then OP_数字のみ少数なし.Checked = True
-            If TempBox(4) = "NumAndAlpha" Then OP_英数字.Checked = True
-            If TempBox(4) = "NumAndSlash" Then OP_日付.Checked = True
 
             If TempBox(5) = "" Then NumUD_桁数.Value = 0
             ' CInt throws on non-numeric text, and the designer leaves the NumericUpDown range at
@@ -138,16 +138,17 @@ Public Class F_人物項目
 
     End Sub
 
-    Private Sub Text_データ内容_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_データ内容.KeyPress
-        ' ";" separates fields in the stored line, so it is blocked in both half and full width.
+    Private Sub Text_データ内容_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_データ内容.KeyPress, Text_項目名.KeyPress
+        ' ";" separates fields in the stored line, so it is blocked in both half and full width,
+        ' in the item name as in the combo list.
         If CStr(e.KeyChar) = ";" Or CStr(e.KeyChar) = "；" Then e.Handled = True
     End Sub
 
     Private Sub OP_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OP_数字のみ少数あり.CheckedChanged, OP_数字のみ少数なし.CheckedChanged, OP_英数字.CheckedChanged, OP_日付.CheckedChanged, OP_規則なし.CheckedChanged
 
-        ' CheckedChanged fires on both the button being checked and the one being unchecked, so
-        ' leaving a rule also sets Disable.
-        If sender.name <> "OP_規則なし" Then Combo_IMEモード.SelectedIndex = 3 'IME-Dis にする
+        ' CheckedChanged fires on both the button being checked and the one being unchecked; only
+        ' a rule being checked sets Disable.
+        If sender.name <> "OP_規則なし" And sender.Checked Then Combo_IMEモード.SelectedIndex = 3 'IME-Dis にする
 
 
     End Sub
@@ -168,9 +169,8 @@ Public Class F_人物項目
         '同一項目があるかチェックする（編集時はしない）
         If EditFlg = False Then
             For J As Integer = 0 To UBound(ItemData)
-                ' A record matches when it starts with the name followed by ";". The name itself
-                ' is read as a Like pattern.
-                If ItemData(J) Like Text_項目名.Text & ";*" Then
+                ' A record matches when its first field is the whole name.
+                If Split(ItemData(J), ";")(0) = Text_項目名.Text Then
                     MsgBox("同一の項目名がすでに存在します。" & vbCrLf & vbCrLf & "　・追加したい場合　：　項目名を変更" & vbCrLf & "　・編集したい場合　：　画面を戻り「項目の編集」を選択", MsgBoxStyle.Exclamation, "【注意】")
                     Text_項目名.Select()
                     Text_項目名.SelectAll()

@@ -98,6 +98,15 @@ Public Class EditorTests
                                                       End Sub, Reply(DialogResult.OK), Reply(DialogResult.Yes))
                         Assert.Equal("削除行を選択してください（行ごと選択）", messages(0))
                         Assert.Equal({"名前<@>New", "名前<@>B", "名前<@>C"}, Column(folder, 0))
+
+                        ' Reopened, the records have no spare slot after the last; the first row deleted.
+                        InEditor(main, Sub(editor)
+                                           editor.DGV_人物.SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
+                                           editor.DGV_人物.Rows(0).Selected = True
+                                           editor.TSMI_行の削除.PerformClick()
+                                           editor.TSMI_保存.PerformClick()
+                                       End Sub, Reply(DialogResult.Yes))
+                        Assert.Equal({"名前<@>B", "名前<@>C"}, Column(folder, 0))
                     End Sub, AddressOf WriteFolder)
     End Sub
 
@@ -116,9 +125,9 @@ Public Class EditorTests
                End Sub
     End Function
 
-    Private Shared Function Refused(editor As F_人物編集, key As Char) As Boolean
+    Private Shared Function Refused(box As Control, key As Char) As Boolean
         Dim args As New KeyPressEventArgs(key)
-        Raise(editor.DGV_人物.EditingControl, "OnKeyPress", args)
+        Raise(box, "OnKeyPress", args)
         Return args.Handled
     End Function
 
@@ -134,6 +143,7 @@ Public Class EditorTests
                                                           editor.TSMI_項目の編集.PerformClick()
                                                           g.CurrentCell = g("Col_血液型", 0)
                                                           editor.TSMI_項目の削除.PerformClick()
+                                                          Assert.Equal({"名前", "作品名", "性別", "歳", "趣味"}, MainFormTests.Lines(folder & "ItemData.txt").Skip(1).Select(Function(l) l.Split(";"c)(0)))
                                                           g.CurrentCell = g(0, 0)
                                                           editor.TSMI_項目の削除.PerformClick()
                                                           g.CurrentCell = g(1, 0)
@@ -142,11 +152,15 @@ Public Class EditorTests
                                                           editor.TSMI_保存.PerformClick()
                                                           g.CurrentCell = g("Col_歳", 0)
                                                           g.BeginEdit(True)
-                                                          Assert.True(Refused(editor, "a"c))
-                                                          Assert.False(Refused(editor, "1"c))
+                                                          Assert.True(Refused(g.EditingControl, "a"c))
+                                                          Assert.False(Refused(g.EditingControl, "1"c))
                                                           g.CancelEdit()
                                                       End Sub,
-                                        ColumnForm("年齢", intRule:=True, digits:=3), ColumnForm("趣味", "碁,将棋"), ColumnForm("歳"),
+                                        Sub(f)
+                                            ' ";" separates the fields of ItemData.txt, so a name refuses it.
+                                            Assert.True(Refused(DirectCast(f, F_人物項目).Text_項目名, ";"c))
+                                            ColumnForm("年齢", intRule:=True, digits:=3)(f)
+                                        End Sub, ColumnForm("趣味", "碁,将棋"), ColumnForm("歳"),
                                         Reply(DialogResult.Yes), Reply(DialogResult.OK), Reply(DialogResult.OK))
                         Assert.Equal({"名前は削除できません", "作品名項目は削除できません"}.Select(Function(m) m.Replace("名前は", "名前項目は")), messages.Skip(1))
                         Assert.Equal({"名前;Text;;IME-Hira;;32767;False", "作品名;Combo;W1,W2;;;;False", "性別;Combo;男,女,両性,無性,不明;;;;False", "歳;Text;;IME-Dis;Int;3;False", "趣味;Combo;碁,将棋;;;;False"}, MainFormTests.Lines(folder & "ItemData.txt").Skip(1))

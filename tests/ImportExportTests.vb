@@ -40,6 +40,13 @@ Public Class ImportExportTests
                                Reply(DialogResult.Yes), Sub(f) f.Close())
                         Assert.DoesNotContain(MainFormTests.Lines(folder & "ItemData.txt"), Function(l) l.StartsWith("趣味;"))
                         Assert.Equal("名前<@>Mia;作品名<@>;性別<@>;血液型<@>A;身長<@>", MainFormTests.Lines(folder & "MonData.txt").Last())
+
+                        ' A header added as a column, then dropped by closing with No: 身長, which begins
+                        ' with its name, stays.
+                        File.WriteAllText(folder & "in.csv", "名前,身" & vbCrLf & "Zed,1" & vbCrLf, Text.Encoding.Default)
+                        EditorTests.InEditor(main, Sub(editor) editor.TSMI_インポート.PerformClick(),
+                                             ChooseFile(folder & "in.csv"), Reply(DialogResult.Yes), Sub(f) DirectCast(f, F_人物項目).Bt_追加.PerformClick(), Reply(DialogResult.No))
+                        EditorTests.InEditor(main, Sub(editor) Assert.Equal({"名前", "作品名", "性別", "血液型", "身長"}, editor.DGV_人物.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText)))
                     End Sub, AddressOf EditorTests.WriteFolder)
     End Sub
 

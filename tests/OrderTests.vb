@@ -70,6 +70,11 @@ Public Class OrderTests
                         EditorTests.InEditor(main, Sub(editor)
                                                        Dim g = editor.DGV_人物
                                                        editor.TSMI_列の並べ替え.PerformClick()
+                                                       ' Pressed and released right of the last column, outside every column.
+                                                       Dim outside = g.GetColumnDisplayRectangle(g.ColumnCount - 1, False).Right + 20
+                                                       Assert.Equal(-1, g.HitTest(outside, 5).ColumnIndex)
+                                                       Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, outside, 5, 0))
+                                                       Raise(g, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, outside, 5, 0))
                                                        Dim header = g.GetCellDisplayRectangle(3, -1, False).Location + New Size(5, 5)
                                                        Raise(g, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, header.X, header.Y, 0))
                                                        Dim pressed = DateTime.Now
