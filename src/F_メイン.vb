@@ -355,7 +355,7 @@ Public Class F_メイン
             End If
 
             '   項目の値を取得し、保存にセット
-            BtValuse = "保存"
+            BtValue = "保存"
 
             '   配分仮置用サイズ設定
             ReDim AtaiBox(CInt(NumUD_コントロール数.Value - 3))
@@ -385,7 +385,7 @@ Public Class F_メイン
             End If
 
             '   項目の値を取得し、項目一覧戻しにセット
-            BtValuse = "展開"
+            BtValue = "展開"
         End If
 
         '   保存・展開履歴Form呼出（項目の履歴を対象にする）
@@ -398,7 +398,7 @@ Public Class F_メイン
         End If
 
         '   展開の場合の処理
-        If Not BtValuse = "保存" Then
+        If Not BtValue = "保存" Then
             '   上書きの再から最後までの値をクリア
             If Str1 = vbYes Then
                 ' Removes every row except 01, and then restores the state the form starts with:
@@ -1037,7 +1037,7 @@ Public Class F_メイン
             '   上限に設定項目の数を指定（人数を超える分の行は空白）
             RndInt(1) = Math.Min(NumUD_コントロール数.Value - 2, I + 1)
             '   同一内容を配分分作成
-            RandamIntGet()
+            RandomIntGet()
             For I2 = 1 To UBound(IntBox)
                 '   乱数結果によって個数分同じ内容を保管
                 StrBox(H) = PuFileData(IntBox(I2))
@@ -1054,7 +1054,7 @@ Public Class F_メイン
             '   抽出結果を保管
             TempBox = Split(AndOr, ";")
             ' IntBox becomes a 1-based identity map over the rows, for example three rows give
-            ' {_, 0, 1, 2}. RandamSetData then shuffles StrBox onto the rows through it, and rows
+            ' {_, 0, 1, 2}. RandomSetData then shuffles StrBox onto the rows through it, and rows
             ' beyond the people drawn stay blank.
             ReDim IntBox(StrBox.Length)
             For I2 = 1 To UBound(IntBox)
@@ -1065,7 +1065,7 @@ Public Class F_メイン
             RndInt(1) = StrBox.Length
 
             '   リスト数だけ表示項目を作る
-            RandamSetData()
+            RandomSetData()
 
         Else
             '   区切り
@@ -1124,7 +1124,7 @@ Public Class F_メイン
                         '   上限に配分値を指定
                         RndInt(1) = L
                         '   配分分乱数取得
-                        RandamIntGet()
+                        RandomIntGet()
 
                         '   乱数値によりデータを抽出
                         For J3 = 1 To UBound(IntBox)
@@ -1177,7 +1177,7 @@ Public Class F_メイン
             RndInt(1) = StrBox.Length
 
             '   リスト数だけ表示項目を作る
-            RandamSetData()
+            RandomSetData()
 
         End If
 
@@ -1362,7 +1362,7 @@ Public Class F_メイン
     '***************************************************************************************
     '   配分設定用乱数取得
     '***************************************************************************************
-    Sub RandamIntGet()
+    Sub RandomIntGet()
 
         Dim I2 As Integer
 
@@ -1392,7 +1392,7 @@ Public Class F_メイン
     '***************************************************************************************
     '   実行ボタンにて抽出された人物の行に項目値を段付する
     '***************************************************************************************
-    Sub RandamSetData()
+    Sub RandomSetData()
 
         Dim I3 As Integer
 

@@ -430,17 +430,17 @@ Public Class F_人物編集
         If TypeOf e.Control Is DataGridViewTextBoxEditingControl = False Then
             Exit Sub
         Else
-            M_変数一覧.DGVTetxt = CType(e.Control, DataGridViewTextBoxEditingControl)
+            M_変数一覧.DGVText = CType(e.Control, DataGridViewTextBoxEditingControl)
             ' The grid reuses its editing text box, so the handler is removed first to avoid
             ' attaching it twice. It is added back only when field 4 holds a rule.
-            RemoveHandler M_変数一覧.DGVTetxt.KeyPress, AddressOf DGV_人物_KeyPress                           'いったん制御解除
+            RemoveHandler M_変数一覧.DGVText.KeyPress, AddressOf DGV_人物_KeyPress                           'いったん制御解除
             M_変数一覧.I = DGV_人物.CurrentCell.ColumnIndex + 1
             ' TempBox is left holding this split entry, and DGV_人物_KeyPress reads TempBox(4) at
             ' every keystroke. Anything that overwrites TempBox while the editor is open changes
             ' the rule that applies.
             M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.I), ";")
             If M_変数一覧.TempBox(4) <> "" Then
-                AddHandler M_変数一覧.DGVTetxt.KeyPress, AddressOf DGV_人物_KeyPress                         '入力規則があれば、入力チェックを掛ける
+                AddHandler M_変数一覧.DGVText.KeyPress, AddressOf DGV_人物_KeyPress                         '入力規則があれば、入力チェックを掛ける
             End If
         End If
     End Sub
@@ -678,8 +678,8 @@ Public Class F_人物編集
 
     Private Sub DGV_人物_DragOver(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles DGV_人物.DragOver
         ' DragEventArgs carry screen coordinates, while HitTest needs client coordinates.
-        M_変数一覧.ItempPoint = DGV_人物.PointToClient(New Point(e.X, e.Y))
-        M_変数一覧.Hit = DGV_人物.HitTest(M_変数一覧.ItempPoint.X, M_変数一覧.ItempPoint.Y)
+        M_変数一覧.ItemPoint = DGV_人物.PointToClient(New Point(e.X, e.Y))
+        M_変数一覧.Hit = DGV_人物.HitTest(M_変数一覧.ItemPoint.X, M_変数一覧.ItemPoint.Y)
         M_変数一覧.J = M_変数一覧.Hit.RowIndex                              '移動中の場合、RowIndexは-1が返ってくる
     End Sub
 
@@ -886,7 +886,7 @@ Public Class F_人物編集
                         M_変数一覧.I = M_変数一覧.ItemData.Length                                       '現在データ末尾の行数の取得
                         ReDim Preserve M_変数一覧.ItemData(M_変数一覧.I)
                         M_変数一覧.ItemData(M_変数一覧.I) = M_変数一覧.Str1
-                        M_変数一覧.BtValuse = "追加"
+                        M_変数一覧.BtValue = "追加"
                         M_変数一覧.Str1 = "Import"
                         ' InsertIndex -1 makes ReadItemAndDeployment append the column.
                         M_変数一覧.InsertIndex = -1
@@ -924,7 +924,7 @@ Public Class F_人物編集
 
         '▲-----項目にそってのデータの読み取り-----▼
 
-        M_変数一覧.BtValuse = ""
+        M_変数一覧.BtValue = ""
         M_変数一覧.Jouken = New String() {"", ""}                        '取り込みごとに選択なしから始める
         For J = 1 To UBound(M_変数一覧.StrBox)
 
@@ -1328,7 +1328,7 @@ Public Class F_人物編集
             ReDim Preserve M_変数一覧.ItemData(M_変数一覧.I)
             ' With EndFG set, Str1 holds the new ItemData entry.
             M_変数一覧.ItemData(M_変数一覧.I) = M_変数一覧.Str1
-            M_変数一覧.BtValuse = "追加"
+            M_変数一覧.BtValue = "追加"
 
         Else
 
@@ -1336,7 +1336,7 @@ Public Class F_人物編集
 
             M_変数一覧.I = M_変数一覧.InsertIndex
             M_変数一覧.ItemData(M_変数一覧.InsertIndex) = M_変数一覧.Str1
-            M_変数一覧.BtValuse = "編集"
+            M_変数一覧.BtValue = "編集"
 
         End If
         ' ItemData is written to file now, not when Save is chosen.

@@ -12,12 +12,12 @@ Public Class F_履歴
         Bt_編集.Enabled = False
         Bt_削除.Enabled = False
 
-        If BtValuse = "保存" Then
+        If BtValue = "保存" Then
             Bt_保存.Enabled = True
             Bt_確定.Enabled = False
         End If
 
-        If BtValuse = "展開" Then
+        If BtValue = "展開" Then
             Bt_保存.Enabled = False
             Bt_確定.Enabled = True
         End If
@@ -108,7 +108,7 @@ Public Class F_履歴
         List_個別.Items.Clear()
 
         TempBox = Split(TempBox3(I), ";", , vbBinaryCompare)     '選択対象が;を区切りで複数項目存在
-        If BtValuse = "展開" Then
+        If BtValue = "展開" Then
             ReDim AtaiBox(UBound(TempBox))
         End If
 
@@ -117,7 +117,7 @@ Public Class F_履歴
         End If
 
         If KouHai = "Haibun" Then
-            If BtValuse = "展開" Then
+            If BtValue = "展開" Then
                 AtaiBox(0) = TempBox(0)     'コンボの選択状態と名前分割　前処理
             End If
 
@@ -130,7 +130,7 @@ Public Class F_履歴
 
             List_個別.Items.Add(TempBox(I2))
 
-            If BtValuse = "展開" Then
+            If BtValue = "展開" Then
                 If KouHai <> "Haibun" Then
                     AtaiBox(I2 - 1) = TempBox(I2)
                 ElseIf KouHai = "Haibun" Then
@@ -141,7 +141,7 @@ Public Class F_履歴
         ' In normal expand mode the loop fills only slots 0 to UBound-1, so the empty last slot is
         ' dropped. Example: "A;1;2" gives AtaiBox(0..2) holding 1 and 2, trimmed to AtaiBox(0..1).
         ' In save mode AtaiBox keeps the caller's current rows.
-        If BtValuse = "展開" AndAlso AtaiBox(UBound(AtaiBox)) Is Nothing Then
+        If BtValue = "展開" AndAlso AtaiBox(UBound(AtaiBox)) Is Nothing Then
             ReDim Preserve AtaiBox(UBound(AtaiBox) - 1)
         End If
     End Sub

@@ -396,7 +396,7 @@ Public Class F_配分
                 Exit Sub
             End If
 
-            BtValuse = "保存"
+            BtValue = "保存"
             ReDim AtaiBox(Lab_コントロール数.Text)
             ' Element 0 holds the category behind a leading "<@>". Elements 1 to n hold
             ' "values<@>count" per row, the layout the expand branch reads back.
@@ -416,7 +416,7 @@ Public Class F_配分
             Next
 
         ElseIf sender.name = "Bt_配分展開" Then
-            BtValuse = "展開"
+            BtValue = "展開"
         End If
 
         '履歴フォーム起動
@@ -429,7 +429,7 @@ Public Class F_配分
         End If
 
         '保存ボタンを押したのであれば、フォーム上の現在の入力状態を保存して終了
-        If BtValuse = "保存" Then
+        If BtValue = "保存" Then
             Exit Sub
         End If
 

@@ -24,7 +24,7 @@ Module M_変数一覧
     Public StrBox() As String       '文字（配列）
     Public MyFile, KouHai As String          'ファイル名
     Public TempBox(), TempBox2(), TempBox3(), Overlap() As String       '文字（テンポラリー）
-    Public FileData(), ItemData(), BtValuse As String	'ファイルデータ
+    Public FileData(), ItemData(), BtValue As String	'ファイルデータ
     Public ReadBox(), Jouken(), AtaiBox(), FileData2(), AndOr As String
     Public HistBox(), Haibun, HaibunHist() As String, PuFileData(), NukiFileD(), AddKoumoku() As String       'ファイルデータ
     Public OpenFD As New OpenFileDialog
@@ -35,10 +35,10 @@ Module M_変数一覧
     Public OP1 As RadioButton
     Public ColType As DataGridViewColumn
     Public Col As DataGridViewComboBoxColumn
-    Public DGVTetxt As DataGridViewTextBoxEditingControl
+    Public DGVText As DataGridViewTextBoxEditingControl
     Public ComCell As DataGridViewComboBoxCell
     Public TextCol As DataGridViewTextBoxColumn
-    Public ItempPoint As System.Drawing.Point
+    Public ItemPoint As System.Drawing.Point
     Public Hit As DataGridView.HitTestInfo
     Public Rand As New System.Random
     Public MyBrush As Brush
