@@ -1044,7 +1044,7 @@ Public Class F_メイン
                 H += 1
 
                 '   一致結果を吐き出し
-                AndOr = AndOr & CStr(IntBox(I2)) & ";"
+                AndOr = AndOr & IntBox(I2) & ";"
 
             Next I2
 
@@ -1132,7 +1132,7 @@ Public Class F_メイン
                             H += 1
 
                             '   一致結果を吐き出し
-                            AndOr = AndOr & CStr(IntBox(J3)) & ";"
+                            AndOr = AndOr & IntBox(J3) & ";"
                         Next J3
                     Else
                         '   件数に届かなかった場合は仮格納から可能な限り出力して残りを空にする
@@ -1145,7 +1145,7 @@ Public Class F_メイン
                             End If
 
                             '   一致結果を吐き出し
-                            AndOr = AndOr & CStr(J4) & ";"
+                            AndOr = AndOr & J4 & ";"
 
                             H += 1
                         Next J4
@@ -1156,7 +1156,7 @@ Public Class F_メイン
                     '   該当項目がない場合は配分値分から値がない項目を作る
                     For J4 = 0 To L - 1
                         StrBox(H) = ""
-                        AndOr = AndOr & CStr(J4) & ";"
+                        AndOr = AndOr & J4 & ";"
                         H += 1
                     Next J4
                 End If

@@ -588,7 +588,6 @@ Public Class F_人物編集
             End If
         ElseIf TSMI_行の並べ替え.Checked Then
             '行並べ替え中
-            M_変数一覧.Row = -1
             M_変数一覧.Row = DGV_人物.HitTest(e.X, e.Y).RowIndex
             Exit Sub
         End If
@@ -879,7 +878,6 @@ Public Class F_人物編集
                     M_変数一覧.TempBox3(0) = M_変数一覧.TempBox(I)
                     M_変数一覧.EndFG = False
                     F_人物項目.ShowDialog()
-                    UBound(M_変数一覧.ItemData)
                     If M_変数一覧.EndFG Then
                         '▲-----項目の追加を処理（一覧にある場合は下でComboの値として追加する）-----▼
 
@@ -899,7 +897,7 @@ Public Class F_人物編集
                             M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.I), ";")
                             M_変数一覧.Str1 = DGV_人物.Columns(M_変数一覧.I).HeaderText
                             M_変数一覧.FileData(I2) = M_変数一覧.FileData(I2) &
-                                String.Concat(";" & M_変数一覧.Str1, "<@>") & DGV_人物(M_変数一覧.I, I2).Value
+                                ";" & M_変数一覧.Str1 & "<@>" & DGV_人物(M_変数一覧.I, I2).Value
                         Next                     '行数分繰り返し
                         ' ReadItemAndDeployment and the loop above overwrite TempBox, so the
                         ' header names are split again for the rest of the loop.
@@ -914,7 +912,6 @@ Public Class F_人物編集
                     ReDim Preserve M_変数一覧.AddKoumoku(M_変数一覧.L)
                 End If
             End If
-            UBound(M_変数一覧.ItemData)
 
         Next I
         If M_変数一覧.L > 0 Then
@@ -1049,7 +1046,6 @@ Public Class F_人物編集
         '▲-----登録の確定-----▼
 
         ReMakeMonData2()
-        UBound(M_変数一覧.FileData)
         Check_編集.Checked = True
     End Sub
 
@@ -1257,7 +1253,6 @@ Public Class F_人物編集
                     ReDim Preserve M_変数一覧.TempBox(M_変数一覧.I)
                 End If
             Next
-            UBound(M_変数一覧.TempBox)
 
             ReDim M_変数一覧.FileData(M_変数一覧.I)
             For I = 0 To M_変数一覧.I
@@ -1351,7 +1346,7 @@ Public Class F_人物編集
                 M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.I), ";")     '最終項目が対象
                 M_変数一覧.Str1 = DGV_人物.Columns(M_変数一覧.I).HeaderText
                 M_変数一覧.FileData(I) = M_変数一覧.FileData(I) &
-                        String.Concat(";" & M_変数一覧.Str1, "<@>") & DGV_人物(M_変数一覧.I, I).Value
+                        ";" & M_変数一覧.Str1 & "<@>" & DGV_人物(M_変数一覧.I, I).Value
 
             Else   '編集による追加の場合
                 ' Editing renames the column's field in each record through ReMakeMonData.
@@ -1444,7 +1439,6 @@ Public Class F_人物編集
         '▲-----ItemDataから値の抹消-----▼
 
         M_変数一覧.Str1 = "Delete"
-        M_変数一覧.TempBox = Split(M_変数一覧.ItemData(M_変数一覧.InsertIndex), ";")
         ' Str1 = "Delete" keeps CellEnter quiet while the column is removed.
         DGV_人物.Columns.RemoveAt(M_変数一覧.InsertIndex)          'DataGridViewの列変数から列を削除
         M_変数一覧.ItemData(M_変数一覧.InsertIndex + 1) = ""
@@ -1719,7 +1713,7 @@ Public Class F_人物編集
 
     Sub ReadItemAndDeployment()
 
-        Dim I, J, K As Integer
+        Dim I, J As Integer
         With DGV_人物
 
             J = UBound(M_変数一覧.ItemData)

@@ -27,7 +27,6 @@ Public Class F_人物項目
 
         ElseIf Str1 = "項目編集" Then
 
-            UBound(ItemData)
             ' Fields are name;kind;choices;IME;rule;digits. At least six fields are needed, or
             ' reading TempBox(5) throws.
             TempBox = Split(ItemData(InsertIndex), ";")
@@ -141,7 +140,7 @@ Public Class F_人物項目
     Private Sub Text_データ内容_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text_データ内容.KeyPress, Text_項目名.KeyPress
         ' ";" separates fields in the stored line, so it is blocked in both half and full width,
         ' in the item name as in the combo list.
-        If CStr(e.KeyChar) = ";" Or CStr(e.KeyChar) = "；" Then e.Handled = True
+        If e.KeyChar = ";" Or e.KeyChar = "；" Then e.Handled = True
     End Sub
 
     Private Sub OP_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OP_数字のみ少数あり.CheckedChanged, OP_数字のみ少数なし.CheckedChanged, OP_英数字.CheckedChanged, OP_日付.CheckedChanged, OP_規則なし.CheckedChanged

@@ -2,7 +2,6 @@ Option Explicit On
 
 
 Imports System.IO
-Imports System.IO.Path
 
 Public Class F_履歴
 
@@ -167,14 +166,13 @@ Public Class F_履歴
 
         If I <> -1 Then      '同一保存名が存在する場合
             Str2 = MsgBox("同一保存名が存在します。上書きしますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "【確認】")
-            ' 7 is the No result.
-            If Str2 = 7 Then
+            If Str2 = vbNo Then
                 Exit Sub
             End If
 
             GetDataForVariable()
 
-            List_履歴一覧.Items.Item(CInt(I)) = Text_保存名.Text
+            List_履歴一覧.Items.Item(I) = Text_保存名.Text
 
             SaveHist()
 
@@ -264,7 +262,7 @@ Public Class F_履歴
             HaibunHist(I) = TempBox3(I)
         End If
 
-        List_履歴一覧.Items.Item(CInt(I)) = Text_保存名.Text
+        List_履歴一覧.Items.Item(I) = Text_保存名.Text
 
         SaveHist()
     End Sub
@@ -274,13 +272,13 @@ Public Class F_履歴
     Private Sub Bt_削除_Click(sender As Object, e As EventArgs) Handles Bt_削除.Click
 
         Str2 = MsgBox("以下の履歴を削除します。よろしいですか？" & vbCrLf & vbCrLf & List_履歴一覧.SelectedItem.ToString, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "【確認】")
-        If Str2 = 7 Then
+        If Str2 = vbNo Then
             Exit Sub
         End If
 
         I = List_履歴一覧.SelectedIndex
         TempBox3(I) = ""
-        List_履歴一覧.Items.RemoveAt(CInt(I))
+        List_履歴一覧.Items.RemoveAt(I)
 
         ReDim TempBox(0)
         Dim I3 As Long

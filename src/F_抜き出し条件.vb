@@ -35,8 +35,6 @@ Public Class F_抜き出し条件
         ' An empty first element means no conditions were kept from an earlier session.
         If M_変数一覧.Jouken(0) <> "" Then              ' --- 入力値が残っていたら
             ReDim M_変数一覧.TempBox2(UBound(M_変数一覧.Jouken))
-            Dim L As Long                               ' --- 加算有効桁数
-            L = UBound(M_変数一覧.TempBox2)
 
             For j As Integer = 0 To UBound(M_変数一覧.Jouken)                              ' --- 条件を取得
                 M_変数一覧.TempBox2(j) = M_変数一覧.Jouken(j)
