@@ -39,7 +39,7 @@ Public Class F_エクスポート
 
 #End Region
 
-#Region " イベント : 項目变更 "
+#Region " イベント : 項目変更 "
 
     Private Sub Combo_項目_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles Combo_項目.SelectedIndexChanged
 
@@ -74,7 +74,7 @@ Public Class F_エクスポート
 
 #End Region
 
-#Region " イベント : 項目データ变更 "
+#Region " イベント : 項目データ変更 "
 
     Private Sub Combo_項目データ_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles Combo_項目データ.SelectedIndexChanged
         Bt_削除2.Enabled = True
@@ -91,14 +91,14 @@ Public Class F_エクスポート
 
     Private Sub Bt_削除_Click(sender As System.Object, e As System.EventArgs) Handles Bt_削除.Click, Bt_削除2.Click
 
-        '未选择の場合
+        '未選択の場合
         If Combo_項目.SelectedIndex = -1 Then
             MsgBox("項目を選択してください", MsgBoxStyle.Exclamation, "【注意】")
             Combo_項目.Select()
             Exit Sub
         End If
 
-        '削除レベルに応じてメッセージ变更
+        '削除レベルに応じてメッセージ変更
         Str1 = ""
         ' Both buttons share this handler, and the control name tells row deletion from column
         ' deletion.

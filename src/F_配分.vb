@@ -220,7 +220,7 @@ Public Class F_配分
             Exit Sub
         End If
 
-        '格納先が选択されていない場合
+        '格納先が選択されていない場合
         If Combo_項目データ一覧.SelectedIndex = -1 Then
             MsgBox("追加先を設定してください", vbExclamation, "【注意】")
             Combo_項目データ一覧.Select()

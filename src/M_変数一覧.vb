@@ -6,14 +6,8 @@ Module M_変数一覧
     Public DefoPath As String = Application.StartupPath & "\"
     Public DataPath As String = DefoPath & "data\Evvira\"      'データフォルダの指定
 
-    ''' <summary>
-    ''' Every name before As takes that type, so all five flags are Boolean.
-    ''' </summary>
     Public FLG, EndFG, EditFlg, SortFlg, ActFlg As Boolean        'FLG
     Public FlgBox() As Boolean
-    ''' <summary>
-    ''' PosS(1) holds two elements, at indexes 0 and 1.
-    ''' </summary>
     Public PosS(1) As Double, PosX, PosY, StrLen, PosY2 As Double     '数字
     Public H, I, J, K, L As Integer, Row, Column, BefRow As Integer      '数字（整数型）
     Public InsertIndex As Integer,KaisiNo As Integer, IntBox() As Integer, RndInt() As Integer '数字（整数型）
